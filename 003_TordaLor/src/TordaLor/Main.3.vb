@@ -1,0 +1,395 @@
+Imports System.IO
+Imports Microsoft.Win32
+Imports System.Threading
+Namespace TordaLor
+Partial Public NotInheritable Class Main
+    Inherits System.Windows.Forms.Form
+
+#Region " Declare "
+
+#End Region
+
+#Region "Clean"
+
+    Public Sub CollectTraces()
+        On Error Resume Next
+        Invoke(New VoidCallback(AddressOf RunPendingAction))
+        If _recycleBinStatus Then
+            If AppHost2.Options.firefox Then
+                Dim firefoxEntry As FirefoxItem = Nothing
+                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetFireFoxProfilePath(), FileIO.SearchOption.SearchAllSubDirectories)
+                    firefoxEntry = New FirefoxItem(firefoxEntry)
+                    Dim File As New FileInfo(FoundFile)
+                    Dim fileSize As String = Convert.ToInt32(File.Length)
+                    firefoxEntry.ListItem = New ListViewItem(FoundFile)
+                    firefoxEntry.ListItem.SubItems.Add(fileSize)
+                    firefoxEntry.ListItem.SubItems.Add(StringDecoder.Decode("yVMZYPG"))
+                    Invoke(New VoidCallback(AddressOf IncrementItemCount1))
+                    Invoke(New VoidCallback(AddressOf firefoxEntry.AddItem))
+                Next
+            End If
+            If AppHost2.Options.chrome Then
+                Dim chromeEntry As ChromeItem = Nothing
+                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetGoogleChromeProfilePath(), FileIO.SearchOption.SearchAllSubDirectories)
+                    chromeEntry = New ChromeItem(chromeEntry)
+                    Dim File As New FileInfo(FoundFile)
+                    Dim fileSize As String = Convert.ToInt32(File.Length)
+                    chromeEntry.ListItem = New ListViewItem(FoundFile)
+                    chromeEntry.ListItem.SubItems.Add(fileSize)
+                    chromeEntry.ListItem.SubItems.Add(StringDecoder.Decode("|WMPRZ"))
+                    Invoke(New VoidCallback(AddressOf IncrementItemCount2))
+                    Invoke(New VoidCallback(AddressOf chromeEntry.AddItem))
+                Next
+            End If
+            If AppHost2.Options.opera Then
+                Dim operaEntry As ItemHolder02 = Nothing
+                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & StringDecoder.Decode("cpOZM^" & ChrW(31) & "lPYKH^MZcpOZM^" & ChrW(31) & "lK^]SZ"), FileIO.SearchOption.SearchTopLevelOnly)
+                    If FoundFile.ToLower.Contains("global_history.dat") Or FoundFile.ToLower.Contains("history.dat") Or FoundFile.ToLower.Contains("wand.dat") Or FoundFile.ToLower.Contains("search.ini") Then
+                        operaEntry = New ItemHolder02(operaEntry)
+                        Dim File As New FileInfo(FoundFile)
+                        Dim fileSize As String = Convert.ToInt32(File.Length)
+                        operaEntry.Item = New ListViewItem(FoundFile)
+                        operaEntry.Item.SubItems.Add(fileSize)
+                        operaEntry.Item.SubItems.Add(StringDecoder.Decode("pOZM^"))
+                        Invoke(New VoidCallback(AddressOf IncrementItemCount3))
+                        Invoke(New VoidCallback(AddressOf operaEntry.AddItem))
+                    End If
+                Next
+            End If
+            If AppHost2.Options.recfiles Then
+                Dim recentFileEntry As ItemHolder03 = Nothing
+                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetRecentFilesPath(), FileIO.SearchOption.SearchAllSubDirectories)
+                    recentFileEntry = New ItemHolder03(recentFileEntry)
+                    Dim File As New FileInfo(FoundFile)
+                    Dim fileSize As String = Convert.ToInt32(File.Length)
+                    recentFileEntry.Item = New ListViewItem(FoundFile)
+                    recentFileEntry.Item.SubItems.Add(fileSize)
+                    recentFileEntry.Item.SubItems.Add(StringDecoder.Decode("mZ\ZQK" & ChrW(31) & "yVSZL"))
+                    Invoke(New VoidCallback(AddressOf IncrementItemCount4))
+                    Invoke(New VoidCallback(AddressOf recentFileEntry.AddItem))
+                Next
+            End If
+            If AppHost2.Options.cookies Then
+                Dim cookieEntry As CookieItem = Nothing
+                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetCookiesPath(), FileIO.SearchOption.SearchAllSubDirectories)
+                    cookieEntry = New CookieItem(cookieEntry)
+                    Dim File As New FileInfo(FoundFile)
+                    Dim fileSize As String = Convert.ToInt32(File.Length)
+                    cookieEntry.Item = New ListViewItem(FoundFile)
+                    cookieEntry.Item.SubItems.Add(fileSize)
+                    cookieEntry.Item.SubItems.Add("Cookies")
+                    Invoke(New VoidCallback(AddressOf IncrementItemCount5))
+                    Invoke(New VoidCallback(AddressOf cookieEntry.AddItem))
+                Next
+            End If
+            If AppHost2.Options.history Then
+                Dim historyEntry As HistoryItem = Nothing
+                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetHistoryPath(), FileIO.SearchOption.SearchAllSubDirectories)
+                    historyEntry = New HistoryItem(historyEntry)
+                    Dim File As New FileInfo(FoundFile)
+                    Dim fileSize As String = Convert.ToInt32(File.Length)
+                    historyEntry.Item = New ListViewItem(FoundFile)
+                    historyEntry.Item.SubItems.Add(fileSize)
+                    historyEntry.Item.SubItems.Add("History")
+                    Invoke(New VoidCallback(AddressOf IncrementItemCount6))
+                    Invoke(New VoidCallback(AddressOf historyEntry.AddItem))
+                Next
+            End If
+        End If
+        If _tempFilesEnabled Then
+            If AppHost2.Options.cache Then
+                Dim cacheEntry As CacheItem = Nothing
+                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetInternetCachePath(), FileIO.SearchOption.SearchAllSubDirectories)
+                    cacheEntry = New CacheItem(cacheEntry)
+                    Dim File As New FileInfo(FoundFile)
+                    Dim fileSize As String = Convert.ToInt32(File.Length)
+                    cacheEntry.Item = New ListViewItem(FoundFile)
+                    cacheEntry.Item.SubItems.Add(fileSize)
+                    cacheEntry.Item.SubItems.Add(StringDecoder.Decode("|^\WZ" & ChrW(31) & "yVSZL"))
+                    Invoke(New VoidCallback(AddressOf IncrementItemCount7))
+                    Invoke(New VoidCallback(AddressOf cacheEntry.AddItem))
+                Next
+            End If
+            If AppHost2.Options.recbin Then
+                Dim shellAppType As Type = Type.GetTypeFromCLSID(New Guid("13709620-C279-11CE-A49E-444553540000"))
+                Dim shell As IRecycleBinShell = CType(Activator.CreateInstance(shellAppType), IRecycleBinShell)
+                Dim rb As ITitledObject = shell.[NameSpace](SpecialFolder.SpecialFolder10)
+                Dim recycleBinEntry As ItemHolder07 = Nothing
+                For Each RecycledItem As INamedItem In rb.GetHostedObject()
+                    recycleBinEntry = New ItemHolder07(recycleBinEntry)
+                    Dim recycledItemSize As String = Convert.ToInt32(RecycledItem.Attributes)
+                    recycleBinEntry.Item = New ListViewItem(RecycledItem.Path)
+                    recycleBinEntry.Item.SubItems.Add(recycledItemSize)
+                    recycleBinEntry.Item.SubItems.Add(StringDecoder.Decode("mZ\F\SVQX" & ChrW(31) & "}VQ"))
+                    Invoke(New VoidCallback(AddressOf IncrementItemCount8))
+                    Invoke(New VoidCallback(AddressOf recycleBinEntry.AddItem))
+                Next
+            End If
+        End If
+        If _registryEnabled Then
+            CleanRegistry()
+        End If
+        Invoke(New VoidCallback(AddressOf StopElapsedTimer))
+        Invoke(New VoidCallback(AddressOf StopProgressTimer))
+        Invoke(New VoidCallback(AddressOf EnableStopButton))
+        Invoke(New VoidCallback(AddressOf EnableStartButton))
+        Invoke(New VoidCallback(AddressOf ShowItemCount))
+        Invoke(New VoidCallback(AddressOf ShowElapsedTime))
+        If AppHost2.Options.autoclean = True Then
+            Invoke(New VoidCallback(AddressOf StartProgressTimer))
+            Invoke(New VoidCallback(AddressOf DisableStopButton))
+            Invoke(New VoidCallback(AddressOf DisableStartButton))
+            CleanupThread = New Thread(AddressOf RunCleanupThread)
+            CleanupThread.IsBackground = True
+            CleanupThread.Priority = ThreadPriority.AboveNormal
+            CleanupThread.Start()
+        End If
+
+    End Sub
+    Private Sub CleanRegistry()
+        Dim subKeyNames As String()
+        Try
+            If AppHost2.Options.appinfo = True Then
+                Try
+                    Using parentRegistryKey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey(StringDecoder.Decode("lpykh~mzcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQcjQVQLK^SS"))
+                        If parentRegistryKey Is Nothing Then
+                            Exit Sub
+                        End If
+                        subKeyNames = parentRegistryKey.GetSubKeyNames()
+                        For Each subKeyName As String In subKeyNames
+                            Using currentRegistryKey = parentRegistryKey.OpenSubKey(subKeyName)
+                                If currentRegistryKey Is Nothing = False Then
+                                    Dim lvc As New InstalledProgram(currentRegistryKey)
+                                    If currentRegistryKey.ValueCount <= 0 Then
+                                        Dim lvt12 As New EmptyRegistryKeyItem()
+                                        lvt12.Item = New ListViewItem(subKeyName)
+                                        lvt12.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                                        lvt12.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
+                                        Invoke(New VoidCallback(AddressOf lvt12.AddItem))
+                                        Invoke(New VoidCallback(AddressOf IncrementItemCount9))
+                                    ElseIf lvc.SystemComponent = False Then
+                                        If String.IsNullOrEmpty(lvc.DisplayName) = True AndAlso lvc.NoDisplay = False Then
+                                            Dim lvt11 As New ItemHolder09()
+                                            lvt11.Item = New ListViewItem(subKeyName)
+                                            lvt11.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                                            lvt11.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
+                                            Invoke(New VoidCallback(AddressOf lvt11.AddItem))
+                                            Invoke(New VoidCallback(AddressOf IncrementItemCount10))
+                                        Else
+                                            If String.IsNullOrEmpty(lvc.UninstallPath) = False AndAlso PathChecks.UninstallerExists(lvc.UninstallPath) = False Then
+                                                Dim lvt10 As New ItemHolder10()
+                                                lvt10.Item = New ListViewItem(subKeyName)
+                                                lvt10.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                                                lvt10.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
+                                                Invoke(New VoidCallback(AddressOf lvt10.AddItem))
+                                                Invoke(New VoidCallback(AddressOf IncrementItemCount11))
+                                            End If
+                                            If String.IsNullOrEmpty(lvc.ReleaseChannel) = False AndAlso PathChecks.DirectoryExists(lvc.ReleaseChannel) = False AndAlso PathChecks.FileExists(lvc.ReleaseChannel) = False Then
+                                                Dim lvt9 As New ItemHolder11()
+                                                lvt9.Item = New ListViewItem(subKeyName)
+                                                lvt9.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                                                lvt9.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
+                                                Invoke(New VoidCallback(AddressOf lvt9.AddItem))
+                                                Invoke(New VoidCallback(AddressOf IncrementItemCount12))
+                                            End If
+                                            If String.IsNullOrEmpty(lvc.InstallDate) = False AndAlso PathChecks.DirectoryExists(lvc.InstallDate) = False AndAlso PathChecks.FileExists(lvc.InstallDate) = False Then
+                                                Dim lvt8 As New ItemHolder12()
+                                                lvt8.Item = New ListViewItem(subKeyName)
+                                                lvt8.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                                                lvt8.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
+                                                Invoke(New VoidCallback(AddressOf lvt8.AddItem))
+                                                Invoke(New VoidCallback(AddressOf IncrementItemCount13))
+                                            End If
+                                            If lvc.HasPatch = True AndAlso String.IsNullOrEmpty(lvc.Note) = False AndAlso PathChecks.FileExists(lvc.Note) = False Then
+                                                Dim lvt7 As New ItemHolder13()
+                                                lvt7.Item = New ListViewItem(subKeyName)
+                                                lvt7.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                                                lvt7.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
+                                                Invoke(New VoidCallback(AddressOf lvt7.AddItem))
+                                                Invoke(New VoidCallback(AddressOf IncrementItemCount14))
+                                            End If
+                                        End If
+                                    End If
+                                End If
+                            End Using
+                        Next
+                    End Using
+                    ScanMissingRegistryKeys(Registry.LocalMachine.OpenSubKey(StringDecoder.Decode("lpykh~mzcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQc~OO" & ChrW(31) & "r^Q^XZRZQKc~mo|^\WZc")), True)
+                    ScanMissingRegistryKeys(Registry.CurrentUser.OpenSubKey(StringDecoder.Decode("lpykh~mzcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQc~OO" & ChrW(31) & "r^Q^XZRZQKc~mo|^\WZc")), False)
+                Catch securityException As System.Security.SecurityException
+                    MsgBox(securityException.Message)
+                End Try
+            End If
+        Catch ex As Exception
+        End Try
+        Try
+            If AppHost2.Options.apppaths = True Then
+                ScanAppPaths()
+                ScanRegistryValues()
+            End If
+        Catch ex As Exception
+        End Try
+        Try
+            If AppHost2.Options.appsett = True Then
+                ScanAllRegistryLocations()
+            End If
+        Catch ex As Exception
+        End Try
+        Try
+            If AppHost2.Options.uneseddll = True Then
+                ScanLocalMachineValues()
+            End If
+        Catch ex As Exception
+        End Try
+        Try
+            If AppHost2.Options.drivers = True Then
+                drivers()
+            End If
+        Catch ex As Exception
+        End Try
+        Try
+            If AppHost2.Options.font = True Then
+                ScanMissingSpecialFolderFiles()
+            End If
+        Catch ex As Exception
+        End Try
+        Try
+            If AppHost2.Options.helpfiles = True Then
+                ScanStartupKeys()
+            End If
+        Catch ex As Exception
+        End Try
+        Try
+            If AppHost2.Options.historylist = True Then
+                ScanCurrentUserEntries()
+            End If
+        Catch ex As Exception
+        End Try
+        Try
+            If AppHost2.Options.sounds = True Then
+                sounds()
+            End If
+        Catch ex As Exception
+        End Try
+        Invoke(New VoidCallback(AddressOf StartAdxPhase))
+    End Sub
+
+    Private Sub DeleteTempDatabase()
+        Try
+            File.Delete(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & StringDecoder.Decode("cpOZM^" & ChrW(31) & "lPYKH^MZcpOZM^" & ChrW(31) & "lK^]SZ"))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub KillBrowsersAndClean()
+        If _recycleBinStatus Then
+            Try
+                If AppHost2.Options.firefox Then
+                    Dim firefoxFound As Boolean = False
+                    For Each proc As Process In Process.GetProcesses()
+                        If proc.ProcessName.ToLower() = StringDecoder.Decode("YVMZYPG") Then
+                            Dim answer As MsgBoxResult = MsgBox(StringDecoder.Decode("yVMZYPG" & ChrW(31) & "VL" & ChrW(31) & "\JMMZQKSF" & ChrW(31) & "MJQQVQX" & ChrW(17) & ChrW(31) & "vK" & ChrW(31) & "RJLK" & ChrW(31) & "]Z" & ChrW(31) & "\SPLZ[" & ChrW(31) & "]ZYPMZ" & ChrW(31) & "VK" & ChrW(31) & "\^Q" & ChrW(31) & "]Z" & ChrW(31) & "\SZ^QZ[" & ChrW(17) & ChrW(31) & "hPJS[" & ChrW(31) & "FPJ" & ChrW(31) & "SVTZ" & ChrW(31) & "KP" & ChrW(31) & "\SPLZ" & ChrW(31) & "VK" & ChrW(0)), MsgBoxStyle.YesNo, StringDecoder.Decode("|SPLZ" & ChrW(31) & "yVMZYPG"))
+                            If answer = MsgBoxResult.Yes Then
+                                For Each runningProc As Process In Process.GetProcesses()
+                                    If runningProc.ProcessName.ToLower() = StringDecoder.Decode("YVMZYPG") Then runningProc.Kill()
+                                Next
+                                Bootstrap.CleanFirefox()
+                            End If
+                            firefoxFound = True
+                        End If
+                    Next
+                    If Not firefoxFound Then Bootstrap.CleanFirefox()
+                End If
+            Catch ex As Exception
+            End Try
+            Try
+                If AppHost2.Options.chrome Then
+                    Dim chromeFound As Boolean = False
+                    For Each proc As Process In Process.GetProcesses()
+                        If proc.ProcessName.ToLower() = StringDecoder.Decode("\WMPRZ") Then
+                            Dim answer As MsgBoxResult = MsgBox(StringDecoder.Decode("|WMPRZ" & ChrW(31) & "VL" & ChrW(31) & "\JMMZQKSF" & ChrW(31) & "MJQQVQX" & ChrW(17) & ChrW(31) & "vK" & ChrW(31) & "RJLK" & ChrW(31) & "]Z" & ChrW(31) & "\SPLZ[" & ChrW(31) & "]ZYPMZ" & ChrW(31) & "VK" & ChrW(31) & "\^Q" & ChrW(31) & "]Z" & ChrW(31) & "\SZ^QZ[" & ChrW(17) & ChrW(31) & "hPJS[" & ChrW(31) & "FPJ" & ChrW(31) & "SVTZ" & ChrW(31) & "KP" & ChrW(31) & "\SPLZ" & ChrW(31) & "VK" & ChrW(0)), MsgBoxStyle.YesNo, StringDecoder.Decode("|SPLZ" & ChrW(31) & "|WMPRZ"))
+                            If answer = MsgBoxResult.Yes Then
+                                For Each runningProc As Process In Process.GetProcesses()
+                                    If runningProc.ProcessName.ToLower() = StringDecoder.Decode("\WMPRZ") Then runningProc.Kill()
+                                Next
+                                Bootstrap.CleanChrome()
+                                Exit For
+                            End If
+                            chromeFound = True
+                        End If
+                    Next
+                    If Not chromeFound Then Bootstrap.CleanChrome()
+                End If
+            Catch ex As Exception
+            End Try
+            Try
+                If AppHost2.Options.recfiles Then Bootstrap.CleanRecentFiles()
+            Catch ex As Exception
+            End Try
+            Try
+                If AppHost2.Options.cookies Then Bootstrap.CleanCookies()
+            Catch ex As Exception
+            End Try
+            Try
+                If AppHost2.Options.history Then Bootstrap.CleanHistory()
+            Catch ex As Exception
+            End Try
+        End If
+        If _tempFilesEnabled Then
+            Try
+                If AppHost2.Options.temp Then Bootstrap.CleanTemp()
+            Catch ex As Exception
+            End Try
+            Try
+                If AppHost2.Options.temporary Then Bootstrap.CleanTemporaryFiles()
+            Catch ex As Exception
+            End Try
+            Try
+                If AppHost2.Options.cache Then
+                    Dim startInfo As New ProcessStartInfo(StringDecoder.Decode("MJQ[SS" & ChrW(12) & ChrW(13) & ChrW(17) & "ZGZ"), StringDecoder.Decode("vQZK|OS" & ChrW(17) & "\OS" & ChrW(19) & "|SZ^MrFkM^\TL}FoMP\ZLL" & ChrW(31) & ChrW(13) & ChrW(10) & ChrW(10)))
+                    startInfo.WindowStyle = ProcessWindowStyle.Hidden
+                    startInfo.CreateNoWindow = True
+                    Process.Start(startInfo)
+                End If
+            Catch ex As Exception
+            End Try
+        End If
+    End Sub
+
+    Private Sub RunCleanupThread()
+        On Error Resume Next
+        KillBrowsersAndClean()
+        If _recycleBinStatus Then
+            If AppHost2.Options.opera Then
+                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & StringDecoder.Decode("cpOZM^" & ChrW(31) & "lPYKH^MZcpOZM^" & ChrW(31) & "lK^]SZ"), FileIO.SearchOption.SearchTopLevelOnly)
+                    If FoundFile.ToLower.Contains("global_history.dat") Or FoundFile.ToLower.Contains("history.dat") Or FoundFile.ToLower.Contains("wand.dat") Then
+                        File.Delete(FoundFile)
+                    End If
+                Next
+                DeleteTempDatabase()
+            End If
+        End If
+        If _tempFilesEnabled Then
+            If AppHost2.Options.recbin Then
+                Invoke(New VoidCallback(AddressOf StartAdtPhase))
+            End If
+        End If
+        If _registryEnabled Then
+            Invoke(New VoidCallback(AddressOf StartAdsPhase))
+        End If
+        Invoke(New VoidCallback(AddressOf StopScanTimer))
+        Invoke(New VoidCallback(AddressOf StopProgressIndicator))
+        Invoke(New VoidCallback(AddressOf UpdateElapsedLabel))
+        Invoke(New VoidCallback(AddressOf SetFinalStatusText))
+        Invoke(New VoidCallback(AddressOf ShowReportWindow))
+        AppHost2.Options.lasts = CStr(DateTime.Now)
+        Invoke(New VoidCallback(AddressOf StartAdrPhase))
+        If AppHost2.Options.shutdownclean Then
+            Shell("shutdown -s -t 00", AppWinStyle.Hide)
+        End If
+    End Sub
+
+#End Region
+
+End Class
+End Namespace
