@@ -113,18 +113,21 @@ Partial Public NotInheritable Class Main
 
         For index = 1 To args.Length - 1
             If args(index) = StringDecoder.Decode(ChrW(18) & "]PPK") Then
-                Me.ShowInTaskbar = False
-                Me.Hide()
+                ' Deferred until Load has ended: a form shows itself after its Load.
+                Me.BeginInvoke(New VoidCallback(Sub()
+                                                    Me.ShowInTaskbar = False
+                                                    Me.Hide()
+                                                End Sub))
             End If
         Next
 
         If AppHost2.Options.first = True Then
-            AppHost2.Options.first = False
-
             Try
                 AppHost2.Options.Upgrade()
             Catch ex As System.Exception
             End Try
+            ' After Upgrade, whose Reload drops what is not saved yet.
+            AppHost2.Options.first = False
 
             If System.IO.Directory.Exists(System.Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & StringDecoder.Decode("cpOZM^" & ChrW(31) & "lPYKH^MZcpOZM^" & ChrW(31) & "lK^]SZ")) Then
                 AppHost2.Options.opera = True

@@ -576,7 +576,7 @@ Partial Public NotInheritable Class Main
 
 #Region " Nested Types "
 
-    Friend NotInheritable Class FirefoxItem
+    Partial Friend NotInheritable Class FirefoxItem
         Public ListItem As ListViewItem
 
         Public Sub New(other As FirefoxItem)
