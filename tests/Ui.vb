@@ -36,13 +36,14 @@ Friend Module Ui
         _marshal.Invoke(work)
     End Sub
 
-    ''' <summary>Settings at their defaults, changed as given, then the main window shown anew.</summary>
+    ''' <summary>Settings at their defaults, changed as given and saved, then the main window shown anew.</summary>
     Public Function StartMain(Optional configure As Action(Of Global.My.MySettings) = Nothing) As TordaLor.Main
         Return Run(Function()
                        AppHost.Forms.Main2.Dispose()
                        AppHost2.Options.Reset()
                        AppHost2.Options.startup = False
                        If configure IsNot Nothing Then configure(AppHost2.Options)
+                       AppHost2.Options.Save()
                        Dim main = AppHost.Forms.Main2
                        main.Show()
                        Return main
