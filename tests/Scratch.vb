@@ -4,12 +4,14 @@ Imports System.Threading
 ''' test command sets up (HOME, TMPDIR, MONO_REGISTRY_PATH, stubs/ first on PATH).</summary>
 Public Module Scratch
 
-    Public Function StartProgram(exe As String, ParamArray args As String()) As Process
+    ''' <summary>Starts the program; given a home, with that folder as its user profile.</summary>
+    Public Function StartProgram(exe As String, Optional home As String = Nothing) As Process
         If String.IsNullOrEmpty(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH")) Then
             Throw New InvalidOperationException("Run the tests with the README's command: HOME, TMPDIR and MONO_REGISTRY_PATH must point at a scratch folder.")
         End If
-        Dim info As New ProcessStartInfo("mono", String.Join(" ", {"""" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, exe) & """"}.Concat(args)))
+        Dim info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, exe) & """")
         info.UseShellExecute = False
+        If home IsNot Nothing Then info.EnvironmentVariables("HOME") = home
         Return Process.Start(info)
     End Function
 
