@@ -22,6 +22,13 @@ Public Class TrayStartupUpdateTests
     End Sub
 
     <Fact>
+    Public Sub M7_TrayMenuClose_ExitsEvenWithTheTraySet()
+        Dim main = Ui.StartMain(Sub(options) options.trayicon = True)
+        Ui.Run(Sub() main.CloseToolStripMenuItem.PerformClick())
+        Assert.True(main.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub StartupRegistration_OnFirstStart_IsWhatTheUninstallerRemoves()
         Dim home = Path.Combine(Environment.GetEnvironmentVariable("TMPDIR"), "startup-" & Guid.NewGuid().ToString("N"))
         Dim task = Path.Combine(home, ".schtasks", "Telvevik Personal Cleaner startup")

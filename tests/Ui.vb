@@ -10,19 +10,21 @@ Imports System.Threading
 Friend Module Ui
 
     Private _marshal As Control
+    Private _loopThread As Thread
 
+    ''' <summary>Starts the thread, and again once a test has ended its loop with Application.Exit.</summary>
     Private Sub EnsureThread()
-        If _marshal IsNot Nothing Then Return
+        If _loopThread IsNot Nothing AndAlso _loopThread.IsAlive Then Return
         Dim ready As New ManualResetEventSlim()
-        Dim loopThread As New Thread(Sub()
-                                         _marshal = New Control()
-                                         _marshal.CreateControl()
-                                         ready.Set()
-                                         Application.Run()
-                                     End Sub)
-        loopThread.IsBackground = True
-        loopThread.SetApartmentState(ApartmentState.STA)
-        loopThread.Start()
+        _loopThread = New Thread(Sub()
+                                     _marshal = New Control()
+                                     _marshal.CreateControl()
+                                     ready.Set()
+                                     Application.Run()
+                                 End Sub)
+        _loopThread.IsBackground = True
+        _loopThread.SetApartmentState(ApartmentState.STA)
+        _loopThread.Start()
         ready.Wait()
     End Sub
 
