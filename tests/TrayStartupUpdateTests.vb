@@ -25,6 +25,7 @@ Public Class TrayStartupUpdateTests
     Public Sub M7_TrayMenuClose_ExitsEvenWithTheTraySet()
         Dim main = Ui.StartMain(Sub(options) options.trayicon = True)
         Ui.Run(Sub() main.CloseToolStripMenuItem.PerformClick())
+        Ui.WaitForExit()
         Assert.True(main.IsDisposed)
     End Sub
 

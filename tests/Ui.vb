@@ -28,6 +28,11 @@ Friend Module Ui
         ready.Wait()
     End Sub
 
+    ''' <summary>Waits until Application.Exit has ended the forms' loop; the next Run starts another.</summary>
+    Public Sub WaitForExit()
+        _loopThread.Join()
+    End Sub
+
     Public Function Run(Of T)(work As Func(Of T)) As T
         EnsureThread()
         Return CType(_marshal.Invoke(work), T)
