@@ -22,4 +22,19 @@ Public Class MainWindowTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub M1_SettingsLeftAtTheirDefaults_AreSavedWithTheirValuesForTheNextStart()
+        ' A fresh profile: no saved settings; each start makes its own settings object.
+        For Each saved In Directory.GetFiles(LocalAppData, "user.config", SearchOption.AllDirectories)
+            File.Delete(saved)
+        Next
+        Dim firstStart As New Global.My.MySettings()
+        firstStart.first = False
+        firstStart.Save()
+
+        Dim secondStart As New Global.My.MySettings()
+        Assert.Equal("QZIZM", secondStart.lasts)
+        Assert.True(secondStart.recfiles)
+    End Sub
+
 End Class
