@@ -47,10 +47,7 @@ Friend Module Ui
     Public Function StartMain(Optional configure As Action(Of Global.My.MySettings) = Nothing) As TordaLor.Main
         Return Run(Function()
                        AppHost.Forms.Main2.Dispose()
-                       ' Each setting to its default by hand: Mono's Reset gives "" for a string on a fresh profile.
-                       For Each setting As Configuration.SettingsProperty In AppHost2.Options.Properties
-                           AppHost2.Options(setting.Name) = ComponentModel.TypeDescriptor.GetConverter(setting.PropertyType).ConvertFromInvariantString(CStr(setting.DefaultValue))
-                       Next
+                       AppHost2.Options.Reset()
                        AppHost2.Options.startup = False
                        If configure IsNot Nothing Then configure(AppHost2.Options)
                        AppHost2.Options.Save()
