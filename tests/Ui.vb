@@ -47,6 +47,8 @@ Friend Module Ui
     Public Function StartMain(Optional configure As Action(Of Global.My.MySettings) = Nothing) As TordaLor.Main
         Return Run(Function()
                        AppHost.Forms.Main2.Dispose()
+                       ' Mono's Reset resets only the values already read from the saved file.
+                       Dim loaded = AppHost2.Options.first
                        AppHost2.Options.Reset()
                        AppHost2.Options.startup = False
                        If configure IsNot Nothing Then configure(AppHost2.Options)
