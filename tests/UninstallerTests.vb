@@ -32,4 +32,37 @@ Public Class UninstallerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub U1_AnUninstallEntryItMayNotRemove_IsReportedAsAFailure()
+        ' As without administrator rights: the machine's uninstall list cannot be changed (chattr +i).
+        Const uninstallKey = "Software\Microsoft\Windows\CurrentVersion\Uninstall\Telvevik Personal Cleaner"
+        Registry.LocalMachine.CreateSubKey(uninstallKey).Close()
+        Dim list = Path.Combine(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), "LocalMachine/software/microsoft/windows/currentversion/uninstall")
+        Dim chattr = Function(flag As String) Process.Start("chattr", flag & " """ & list & """")
+        Using locked = chattr("+i")
+            locked.WaitForExit()
+            Assert.Equal(0, locked.ExitCode)
+        End Using
+        Try
+            ' The message it shows, read from mono's trace of the message box.
+            Using unin = Scratch.StartProgram("Unin.exe", monoOptions:="--trace=M:System.Windows.Forms.MessageBox:Show")
+                Dim shown = Threading.Tasks.Task.Run(Function()
+                                                         Dim line = unin.StandardOutput.ReadLine()
+                                                         While line IsNot Nothing AndAlso Not line.Contains("MessageBox:Show")
+                                                             line = unin.StandardOutput.ReadLine()
+                                                         End While
+                                                         Return line
+                                                     End Function)
+                Assert.True(shown.Wait(30000), "no message was shown")
+                unin.Kill()
+                Assert.Contains("could not be uninstalled", shown.Result)
+            End Using
+            Using entry = Registry.LocalMachine.OpenSubKey(uninstallKey)
+                Assert.NotNull(entry)
+            End Using
+        Finally
+            chattr("-i").WaitForExit()
+        End Try
+    End Sub
+
 End Class

@@ -30,10 +30,13 @@ Public Class Form1
             Catch ex As Exception
             End Try
         End If
+        ' Without administrator rights this fails; an entry already gone is no failure.
+        Dim failure As String = Nothing
         Try
-            My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Uninstall", True).DeleteSubKey( _
-                "Telvevik Personal Cleaner")
+            My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Uninstall", True)?.DeleteSubKey( _
+                "Telvevik Personal Cleaner", False)
         Catch ex As Exception
+            failure = ex.Message
         End Try
         Try
             Dim startm As String = Environment.GetFolderPath(Environment.SpecialFolder.StartMenu)
@@ -56,9 +59,13 @@ Public Class Form1
         Catch ex As Exception
 
         End Try
-        ' Shown whatever the steps above did, since each one swallows its own errors; the folder
-        ' deletion waits until it is dismissed.
-        MsgBox("Telvevik Personal Cleaner has been uninstalled successfully", MsgBoxStyle.Information)
+        ' Success unless the uninstall entry stays; the other steps swallow their own errors. The
+        ' folder deletion waits until the message is dismissed.
+        If failure Is Nothing Then
+            MsgBox("Telvevik Personal Cleaner has been uninstalled successfully", MsgBoxStyle.Information)
+        Else
+            MsgBox("Telvevik Personal Cleaner could not be uninstalled: " & failure, MsgBoxStyle.Critical)
+        End If
         Try
             Dim syscmd As String = Environment.GetFolderPath(Environment.SpecialFolder.SystemX86)
             Dim cmdstart As New System.Diagnostics.ProcessStartInfo
