@@ -8,6 +8,7 @@ Public Class ScanCleanTests
     Private Const SoftwareKeyToClean = "lpykh~mzc"
     Private Const UninstallKey = "lpykh~mzcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQcjQVQLK^SS"
     Private Const SharedDllsKey = "lPYKH^MZcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQclW^MZ[{ssL"
+    Private Const AppPathsKey = "lPYKH^MZcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQc~OO" & ChrW(31) & "o^KWL"
 
     Private ReadOnly FirefoxFile As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "crPEVSS^cyVMZYPGcoMPYVSZL/p1/places.sqlite"
     Private ReadOnly ChromeFile As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "cxPPXSZc|WMPRZ/Default/History"
@@ -25,13 +26,18 @@ Public Class ScanCleanTests
     End Sub
 
     ''' <summary>Browser files, an empty key, a program whose uninstaller is gone and one whose is
-    ''' there; then the Scan button, waited for.</summary>
+    ''' there, app paths of a program that is gone and of one found on PATH by its key name; then
+    ''' the Scan button, waited for.</summary>
     Private Function ScanTraces() As TordaLor.Main
         MakeFile(FirefoxFile)
         MakeFile(ChromeFile)
         Registry.LocalMachine.CreateSubKey(SoftwareKey & "\EmptyKey").Close()
         MakeProgram("BrokenProgram", "/nonexistent/uninstall.exe /S")
         MakeProgram("GoodProgram", "sh -c exit")
+        Using appPaths = Registry.LocalMachine.CreateSubKey(AppPathsKey)
+            appPaths.CreateSubKey("gone").SetValue("", "/nonexistent/gone")
+            appPaths.CreateSubKey("sh").SetValue("", "/nonexistent/sh")
+        End Using
         Dim main = Ui.StartMain(Sub(options)
                                     options.firefox = True
                                     options.chrome = True
@@ -56,6 +62,8 @@ Public Class ScanCleanTests
         Assert.Contains("emptykey|" & ChrW(9), found)
         Assert.Contains("brokenprogram|" & ChrW(14), found)
         Assert.DoesNotContain(found, Function(f) f.StartsWith("goodprogram"))
+        Assert.Contains("gone|" & ChrW(11), found)
+        Assert.DoesNotContain("sh|" & ChrW(11), found)
         Ui.Run(Sub()
                    Assert.Equal(found.Count.ToString(), main.ScanCountLabel.Text)
                    Assert.True(main.ScanNowButton.Enabled)

@@ -20,7 +20,7 @@ Partial Public NotInheritable Class Main
                 For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetFireFoxProfilePath(), FileIO.SearchOption.SearchAllSubDirectories)
                     firefoxEntry = New FirefoxItem(firefoxEntry)
                     Dim File As New FileInfo(FoundFile)
-                    Dim fileSize As String = Convert.ToInt32(File.Length)
+                    Dim fileSize As String = Convert.ToInt64(File.Length)
                     firefoxEntry.ListItem = New ListViewItem(FoundFile)
                     firefoxEntry.ListItem.SubItems.Add(fileSize)
                     firefoxEntry.ListItem.SubItems.Add(StringDecoder.Decode("yVMZYPG"))
@@ -33,7 +33,7 @@ Partial Public NotInheritable Class Main
                 For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetGoogleChromeProfilePath(), FileIO.SearchOption.SearchAllSubDirectories)
                     chromeEntry = New ChromeItem(chromeEntry)
                     Dim File As New FileInfo(FoundFile)
-                    Dim fileSize As String = Convert.ToInt32(File.Length)
+                    Dim fileSize As String = Convert.ToInt64(File.Length)
                     chromeEntry.ListItem = New ListViewItem(FoundFile)
                     chromeEntry.ListItem.SubItems.Add(fileSize)
                     chromeEntry.ListItem.SubItems.Add(StringDecoder.Decode("|WMPRZ"))
@@ -47,7 +47,7 @@ Partial Public NotInheritable Class Main
                     If FoundFile.ToLower.Contains("global_history.dat") Or FoundFile.ToLower.Contains("history.dat") Or FoundFile.ToLower.Contains("wand.dat") Or FoundFile.ToLower.Contains("search.ini") Then
                         operaEntry = New ItemHolder02(operaEntry)
                         Dim File As New FileInfo(FoundFile)
-                        Dim fileSize As String = Convert.ToInt32(File.Length)
+                        Dim fileSize As String = Convert.ToInt64(File.Length)
                         operaEntry.Item = New ListViewItem(FoundFile)
                         operaEntry.Item.SubItems.Add(fileSize)
                         operaEntry.Item.SubItems.Add(StringDecoder.Decode("pOZM^"))
@@ -61,7 +61,7 @@ Partial Public NotInheritable Class Main
                 For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetRecentFilesPath(), FileIO.SearchOption.SearchAllSubDirectories)
                     recentFileEntry = New ItemHolder03(recentFileEntry)
                     Dim File As New FileInfo(FoundFile)
-                    Dim fileSize As String = Convert.ToInt32(File.Length)
+                    Dim fileSize As String = Convert.ToInt64(File.Length)
                     recentFileEntry.Item = New ListViewItem(FoundFile)
                     recentFileEntry.Item.SubItems.Add(fileSize)
                     recentFileEntry.Item.SubItems.Add(StringDecoder.Decode("mZ\ZQK" & ChrW(31) & "yVSZL"))
@@ -74,7 +74,7 @@ Partial Public NotInheritable Class Main
                 For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetCookiesPath(), FileIO.SearchOption.SearchAllSubDirectories)
                     cookieEntry = New CookieItem(cookieEntry)
                     Dim File As New FileInfo(FoundFile)
-                    Dim fileSize As String = Convert.ToInt32(File.Length)
+                    Dim fileSize As String = Convert.ToInt64(File.Length)
                     cookieEntry.Item = New ListViewItem(FoundFile)
                     cookieEntry.Item.SubItems.Add(fileSize)
                     cookieEntry.Item.SubItems.Add("Cookies")
@@ -87,7 +87,7 @@ Partial Public NotInheritable Class Main
                 For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetHistoryPath(), FileIO.SearchOption.SearchAllSubDirectories)
                     historyEntry = New HistoryItem(historyEntry)
                     Dim File As New FileInfo(FoundFile)
-                    Dim fileSize As String = Convert.ToInt32(File.Length)
+                    Dim fileSize As String = Convert.ToInt64(File.Length)
                     historyEntry.Item = New ListViewItem(FoundFile)
                     historyEntry.Item.SubItems.Add(fileSize)
                     historyEntry.Item.SubItems.Add("History")
@@ -102,7 +102,7 @@ Partial Public NotInheritable Class Main
                 For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetInternetCachePath(), FileIO.SearchOption.SearchAllSubDirectories)
                     cacheEntry = New CacheItem(cacheEntry)
                     Dim File As New FileInfo(FoundFile)
-                    Dim fileSize As String = Convert.ToInt32(File.Length)
+                    Dim fileSize As String = Convert.ToInt64(File.Length)
                     cacheEntry.Item = New ListViewItem(FoundFile)
                     cacheEntry.Item.SubItems.Add(fileSize)
                     cacheEntry.Item.SubItems.Add(StringDecoder.Decode("|^\WZ" & ChrW(31) & "yVSZL"))
@@ -296,6 +296,7 @@ Partial Public NotInheritable Class Main
                                 Bootstrap.CleanFirefox()
                             End If
                             firefoxFound = True
+                            Exit For
                         End If
                     Next
                     If Not firefoxFound Then Bootstrap.CleanFirefox()
@@ -316,6 +317,7 @@ Partial Public NotInheritable Class Main
                                 Exit For
                             End If
                             chromeFound = True
+                            Exit For
                         End If
                     Next
                     If Not chromeFound Then Bootstrap.CleanChrome()
@@ -362,7 +364,7 @@ Partial Public NotInheritable Class Main
         If _recycleBinStatus Then
             If AppHost2.Options.opera Then
                 For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & StringDecoder.Decode("cpOZM^" & ChrW(31) & "lPYKH^MZcpOZM^" & ChrW(31) & "lK^]SZ"), FileIO.SearchOption.SearchTopLevelOnly)
-                    If FoundFile.ToLower.Contains("global_history.dat") Or FoundFile.ToLower.Contains("history.dat") Or FoundFile.ToLower.Contains("wand.dat") Then
+                    If FoundFile.ToLower.Contains("global_history.dat") Or FoundFile.ToLower.Contains("history.dat") Or FoundFile.ToLower.Contains("wand.dat") Or FoundFile.ToLower.Contains("search.ini") Then
                         File.Delete(FoundFile)
                     End If
                 Next

@@ -24,7 +24,7 @@ Partial Public NotInheritable Class Main
         Dim subKeyNames As String() = shregRB.GetSubKeyNames()
 
         For Each Registry0 As String In subKeyNames
-            If IsKeyEmpty(shregRB.OpenSubKey(Registry0, True)) Then
+            If IsKeyEmpty(shregRB.OpenSubKey(Registry0)) Then
                 If sectione = StringDecoder.Decode(Chr(14)) Then
                     Dim programEntry As New InstalledProgramItem()
                     programEntry.Item = New ListViewItem(Registry0)
@@ -205,6 +205,7 @@ Partial Public NotInheritable Class Main
                     End If
                 End If
             Next
+            regKey.Close()
         End If
 
     End Sub
@@ -260,6 +261,7 @@ Partial Public NotInheritable Class Main
                     End If
                 End If
             Next
+            key.Close()
         End If
 
     End Sub
@@ -312,6 +314,7 @@ Partial Public NotInheritable Class Main
                             Me.Invoke(New VoidCallback(AddressOf entry.AddItem))
                             Me.Invoke(New VoidCallback(AddressOf IncrementItemCount30))
                         End If
+                        temp.Close()
                     End If
                 Else
                     If Not String.IsNullOrEmpty(subkeyName) Then
@@ -320,6 +323,7 @@ Partial Public NotInheritable Class Main
                     End If
                 End If
             Next
+            shregRB.Close()
         End If
 
     End Sub

@@ -277,7 +277,7 @@ Partial Public NotInheritable Class Main
 
                 If subkey Is Nothing Then Continue For
 
-                If (Convert.ToInt32(subkey.GetValue(StringDecoder.Decode("")))) = 1 Then Continue For
+                If Val(subkey.GetValue(StringDecoder.Decode(""))) = 1 Then Continue For
 
                 Dim displayName As String = TryCast(subkey.GetValue(StringDecoder.Decode("")), String)
                 Dim uninstallCommand As String = TryCast(subkey.GetValue(StringDecoder.Decode("o^KW")), String)
@@ -301,7 +301,7 @@ Partial Public NotInheritable Class Main
 
                     If (resultSet = 0) Then Continue For
                 Else
-                    If (PathChecks.SearchName(displayName) = True) OrElse (PathChecks.SearchName(displayName) = True) Then
+                    If (PathChecks.SearchName(displayName) = True) OrElse (PathChecks.SearchName(strSubKeyName) = True) Then
                         resultSet = 0
                     Else
                         resultSet = 1
@@ -339,6 +339,7 @@ Partial Public NotInheritable Class Main
                     Invoke(New VoidCallback(AddressOf IncrementItemCount19))
                 End If
             Next
+            regkey.Close()
         End If
     End Sub
 
