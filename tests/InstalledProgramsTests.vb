@@ -2,15 +2,16 @@ Public Class InstalledProgramsTests
 
     ' The key and value names InstalledProgramsForm reads, as they stand in the code: it lists the
     ' subkeys of ProgramsKey and reads each one's values at ProgramsKey & "c" & name; "." in a file
-    ' name is ChrW(17) there.
+    ' name is ChrW(17) there, and "{" (of an installer package's command) is "D".
     Private Const ProgramsKey = "lPYKH^MZcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQcjQVQLK^SS"
     ' The second list it reads, there as on a 64-bit Windows; where it is missing, the form's
     ' On Error Resume Next lists the last program of the first list once more.
     Private Const RunOnceKey = "lpykh~mzchPH" & ChrW(9) & ChrW(11) & ChrW(12) & ChrW(13) & "qP[ZcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQcjQVQLK^SS"
+    Private ReadOnly Home As String = Environment.GetEnvironmentVariable("HOME")
 
-    Private Shared Sub MakeProgram(name As String, uninstaller As String)
-        Registry.LocalMachine.CreateSubKey(ProgramsKey & "\" & name).Close()
-        Using key = Registry.LocalMachine.CreateSubKey(ProgramsKey & "c" & name)
+    Private Shared Sub MakeProgram(list As String, name As String, uninstaller As String)
+        Registry.LocalMachine.CreateSubKey(list & "\" & name).Close()
+        Using key = Registry.LocalMachine.CreateSubKey(list & "c" & name)
             key.SetValue("{VLOS^Fq^RZ", name)
             key.SetValue("jQvQLK^SSlKMVQX", uninstaller)
             key.SetValue("Publisher", name & " Ltd")
@@ -20,31 +21,58 @@ Public Class InstalledProgramsTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub M6_ListsProgramsAndUninstallsTheCheckedOne()
-        Dim home = Environment.GetEnvironmentVariable("HOME")
-        Dim script = Path.Combine(home, "uninst-a" & ChrW(17) & "exe")
-        ' The program's uninstaller removes its own keys, as Mono keeps them (names in lower case).
-        Dim keyFolder = "$MONO_REGISTRY_PATH/LocalMachine/" & ProgramsKey.ToLower().Replace("\", "/")
-        File.WriteAllText(script, "#!/bin/sh" & vbLf & "rm -rf """ & keyFolder & "/proga"" """ & keyFolder & "cproga""" & vbLf)
+    ''' <summary>The program of the list read last has no version and no install date.</summary>
+    Private Shared Function StripLastRead(list As String) As String
+        Dim last = Registry.LocalMachine.OpenSubKey(list).GetSubKeyNames().Last()
+        Using key = Registry.LocalMachine.OpenSubKey(list & "c" & last, True)
+            key.DeleteValue("{VLOS^FiZMLVPQ")
+            key.DeleteValue("vQLK^SS{^KZ")
+            Return CStr(key.GetValue("{VLOS^Fq^RZ"))
+        End Using
+    End Function
+
+    ''' <summary>An uninstaller that records its arguments and removes its program's keys from the
+    ''' list, as Mono keeps them (names in lower case).</summary>
+    Private Function MakeUninstaller(list As String, name As String) As String
+        Dim script = Path.Combine(Home, "uninst-" & name)
+        Dim keyFolder = "$MONO_REGISTRY_PATH/LocalMachine/" & list.ToLower().Replace("\", "/")
+        File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo ""$@"" > """ & script & ".args""" & vbLf &
+                          "rm -rf """ & keyFolder & "/" & name & """ """ & keyFolder & "c" & name & """" & vbLf)
         Process.Start("chmod", "+x """ & script & """").WaitForExit()
-        Registry.LocalMachine.CreateSubKey(RunOnceKey).Close()
-        MakeProgram("ProgA", script)
-        MakeProgram("ProgB", Path.Combine(home, "uninst-b" & ChrW(17) & "exe"))
+        Return script
+    End Function
+
+    <Fact>
+    Public Sub M6_ListsProgramsAndUninstallsTheCheckedOneAndTheSelectedOne()
+        Dim dotted = Path.Combine(Home, "app" & ChrW(17) & "d", "uninst-c" & ChrW(17) & "ZGZ")
+        MakeProgram(ProgramsKey, "ProgA", MakeUninstaller(ProgramsKey, "proga") & " /XDa")
+        MakeProgram(RunOnceKey, "ProgB", MakeUninstaller(RunOnceKey, "progb") & " /XDb")
+        MakeProgram(ProgramsKey, "ProgC", """" & dotted & """ /S")
+        MakeProgram(RunOnceKey, "ProgD", Path.Combine(Home, "uninst-d") & " /S")
+        Dim bare = {StripLastRead(ProgramsKey), StripLastRead(RunOnceKey)}
         Dim main = Ui.StartMain()
 
         Ui.CallPrivate(main, "OpenInstalledPrograms", main.Label27, EventArgs.Empty)
         Ui.Run(Sub()
                    Dim window = Application.OpenForms.OfType(Of InstalledProgramsForm)().Single()
                    Dim list = window.ProgramListView
-                   Assert.Equal({"ProgA", "ProgB"}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
-                   Assert.Equal({"ProgA", "ProgA Ltd", "1234" & ChrW(31) & "t]", "2.1", "15" & ChrW(18) & "01" & ChrW(18) & "2024", script},
-                                list.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
+                   Dim row = Function(i As Integer) list.Items(i).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray()
+                   Assert.Equal({"ProgA", "ProgB", "ProgC", "ProgD"}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+                   For i = 0 To 3
+                       Dim expected = If(bare.Contains(list.Items(i).Text), {"", ""}, {"2.1", "15" & ChrW(18) & "01" & ChrW(18) & "2024"})
+                       Assert.Equal({list.Items(i).Text & " Ltd", "1234" & ChrW(31) & "t]"}.Concat(expected), row(i).Skip(1).Take(4))
+                   Next
+                   Assert.Equal({dotted, Path.Combine(Home, "uninst-d")}, {row(2)(5), row(3)(5)})
+
                    list.Items(0).Checked = True
                    window.UninstallButton.PerformClick()
-                   Assert.Equal({"ProgB"}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+                   Assert.Equal({"ProgB", "ProgC", "ProgD"}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+                   list.Items(0).Selected = True
+                   window.RemoveMenuItem.PerformClick()
+                   Assert.Equal({"ProgC", "ProgD"}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
                End Sub)
-        Assert.Null(Registry.LocalMachine.OpenSubKey(ProgramsKey & "\ProgA"))
+        Assert.Equal("/XDa", File.ReadAllText(Path.Combine(Home, "uninst-proga.args")).Trim())
+        Assert.Equal("/XDb", File.ReadAllText(Path.Combine(Home, "uninst-progb.args")).Trim())
     End Sub
 
 End Class

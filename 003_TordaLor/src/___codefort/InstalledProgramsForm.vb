@@ -56,7 +56,8 @@ Public NotInheritable Class InstalledProgramsForm
             For Each item As ListViewItem In Me.ProgramListView.CheckedItems
                 Dim pross As New Process
                 Dim processInfo As New ProcessStartInfo
-                processInfo.FileName = item.SubItems(5).Text
+                processInfo.FileName = PathChecks.SplitCommand(item.SubItems(5).Text)(0)
+                processInfo.Arguments = PathChecks.SplitCommand(item.SubItems(5).Text)(1)
                 pross.StartInfo = processInfo
 
                 pross.Start()
@@ -101,7 +102,8 @@ Public NotInheritable Class InstalledProgramsForm
 
             Dim processinfo As New ProcessStartInfo
 
-            processinfo.FileName = Me.ProgramListView.SelectedItems.Item(0).SubItems(5).Text
+            processinfo.FileName = PathChecks.SplitCommand(Me.ProgramListView.SelectedItems.Item(0).SubItems(5).Text)(0)
+            processinfo.Arguments = PathChecks.SplitCommand(Me.ProgramListView.SelectedItems.Item(0).SubItems(5).Text)(1)
             pross.StartInfo = processinfo
 
             pross.Start()
@@ -124,7 +126,7 @@ Public NotInheritable Class InstalledProgramsForm
 
     Private Sub SearchOnlineMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchOnlineMenuItem.Click
         If ProgramListView.SelectedItems.Count > 0 Then
-            System.Diagnostics.Process.Start(StringDecoder.aud("WKKOL" & ChrW(5) & ChrW(16) & ChrW(16) & "HHH" & ChrW(17) & "XPPXSZ" & ChrW(17) & "OK" & ChrW(16) & "LZ^M\W" & ChrW(0) & "N" & ChrW(2)) & ProgramListView.SelectedItems.Item(0).SubItems.Item(0).Text)
+            System.Diagnostics.Process.Start(StringDecoder.aud("WKKOL" & ChrW(5) & ChrW(16) & ChrW(16) & "HHH" & ChrW(17) & "XPPXSZ" & ChrW(17) & "OK" & ChrW(16) & "LZ^M\W" & ChrW(0) & "N" & ChrW(2)) & Uri.EscapeDataString(ProgramListView.SelectedItems.Item(0).SubItems.Item(0).Text))
         End If
     End Sub
 
@@ -159,7 +161,7 @@ Public NotInheritable Class InstalledProgramsForm
 
                     Else
 
-                        sFileName = sFileName.Substring(0, sFileName.IndexOf(StringDecoder.aud(ChrW(17))) + 4).Trim(""""c)
+                        sFileName = PathChecks.SplitCommand(sFileName)(0)
 
                         If File.Exists(sFileName) Then
                             IconList.Images.Add(sProductName, Icon.ExtractAssociatedIcon(sFileName))
@@ -241,12 +243,12 @@ Public NotInheritable Class InstalledProgramsForm
 
             End If
 
-            Dim versionText As String = moReg.GetValue(StringDecoder.aud("{VLOS^FiZMLVPQ")).ToString
+            Dim versionText As String = moReg.GetValue(StringDecoder.aud("{VLOS^FiZMLVPQ"), String.Empty).ToString
             If versionText.ToLower.StartsWith(StringDecoder.aud("\")) Then
                 versionText = StringDecoder.aud(ChrW(18))
             End If
 
-            Dim installDate As String = moReg.GetValue(StringDecoder.aud("vQLK^SS{^KZ")).ToString
+            Dim installDate As String = moReg.GetValue(StringDecoder.aud("vQLK^SS{^KZ"), String.Empty).ToString
 
             If moReg.GetValue(StringDecoder.aud("vQLK^SS{^KZ")) IsNot Nothing Then
                 If installDate = "" Then
@@ -311,7 +313,7 @@ Public NotInheritable Class InstalledProgramsForm
 
                     Else
 
-                        sFileName = sFileName.Substring(0, sFileName.IndexOf(StringDecoder.aud(ChrW(17))) + 4).Trim(""""c)
+                        sFileName = PathChecks.SplitCommand(sFileName)(0)
 
                         If File.Exists(sFileName) Then
                             IconList.Images.Add(sProductName, Icon.ExtractAssociatedIcon(sFileName))
@@ -393,12 +395,12 @@ Public NotInheritable Class InstalledProgramsForm
 
             End If
 
-            Dim versionText As String = moReg.GetValue(StringDecoder.aud("{VLOS^FiZMLVPQ")).ToString
+            Dim versionText As String = moReg.GetValue(StringDecoder.aud("{VLOS^FiZMLVPQ"), String.Empty).ToString
             If versionText.ToLower.StartsWith(StringDecoder.aud("\")) Then
                 versionText = StringDecoder.aud(ChrW(18))
             End If
 
-            Dim installDate As String = moReg.GetValue(StringDecoder.aud("vQLK^SS{^KZ")).ToString
+            Dim installDate As String = moReg.GetValue(StringDecoder.aud("vQLK^SS{^KZ"), String.Empty).ToString
 
             If moReg.GetValue(StringDecoder.aud("vQLK^SS{^KZ")) IsNot Nothing Then
                 If installDate = "" Then

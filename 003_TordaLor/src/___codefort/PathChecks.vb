@@ -29,18 +29,24 @@ Friend NotInheritable Class PathChecks
         Return Exists(path)
     End Function
 
-    ''' <summary>The program part of an uninstall command: the quoted part, else what runs up to the
-    ''' first ".exe", else up to the first blank; found as it is or on PATH.</summary>
-    Public Shared Function UninstallerExists(ByVal command As String) As Boolean
-        Dim program As String = Environment.ExpandEnvironmentVariables(command).Trim()
-        If program.StartsWith("""") Then
-            program = program.Substring(1).Split(""""c)(0)
-        ElseIf program.ToLower().Contains(".exe") Then
-            program = program.Substring(0, program.ToLower().IndexOf(".exe") + 4)
-        ElseIf program.Contains(" ") Then
-            program = program.Substring(0, program.IndexOf(" "c))
+    ''' <summary>An uninstall command's program part and its arguments: the program is the quoted
+    ''' part, else what runs up to the first ".exe", else up to the first blank.</summary>
+    Public Shared Function SplitCommand(ByVal command As String) As String()
+        command = command.Trim()
+        Dim programEnd As Integer = command.Length
+        If command.StartsWith("""") AndAlso command.IndexOf(""""c, 1) > 0 Then
+            programEnd = command.IndexOf(""""c, 1) + 1
+        ElseIf command.ToLower().Contains(".exe") Then
+            programEnd = command.ToLower().IndexOf(".exe") + 4
+        ElseIf command.Contains(" ") Then
+            programEnd = command.IndexOf(" "c)
         End If
-        Return SearchName(program)
+        Return {command.Substring(0, programEnd).Trim(""""c), command.Substring(programEnd).Trim()}
+    End Function
+
+    ''' <summary>The program part of an uninstall command, found as it is or on PATH.</summary>
+    Public Shared Function UninstallerExists(ByVal command As String) As Boolean
+        Return SearchName(SplitCommand(Environment.ExpandEnvironmentVariables(command))(0))
     End Function
 
     ''' <summary>The file in the folder.</summary>
