@@ -22,6 +22,37 @@ Public Class MainWindowTests
                End Sub)
     End Sub
 
+    Private Shared Function Xwininfo(args As String) As String
+        Dim info As New ProcessStartInfo("xwininfo", args) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using x = Process.Start(info)
+            Return x.StandardOutput.ReadToEnd()
+        End Using
+    End Function
+
+    ''' <summary>The top-level windows that bear the main window's title.</summary>
+    Private Shared Function MainWindows() As List(Of String)
+        Return Xwininfo("-root -children").Split(ChrW(10)).Where(Function(l) l.Contains("""gIVMJL")).Select(Function(l) l.Trim().Split(" "c)(0)).ToList()
+    End Function
+
+    <Fact>
+    Public Sub M1_StartedWithTheStartArgument_ShowsNoWindow()
+        Dim home = Path.Combine(Environment.GetEnvironmentVariable("TMPDIR"), "hidden-" & Guid.NewGuid().ToString("N"))
+        Dim task = Path.Combine(home, ".schtasks", "Telvevik Personal Cleaner startup")
+        Dim ownWindows = MainWindows()
+        Using cleaner = Scratch.StartProgram("Telvevik Personal Cleaner.exe", home, arguments:=ChrW(18) & "]PPK")
+            Try
+                ' Its first start registers the task in Load; a window shows, if at all, right after.
+                Assert.True(Scratch.WaitFor(Function() File.Exists(task)), "the program did not start")
+                Threading.Thread.Sleep(3000)
+                Dim windows = MainWindows().Except(ownWindows).ToList()
+                Assert.NotEmpty(windows)
+                Assert.All(windows, Sub(w) Assert.Contains("IsUnMapped", Xwininfo("-id " & w)))
+            Finally
+                cleaner.Kill()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub M1_SettingsLeftAtTheirDefaults_AreSavedWithTheirValuesForTheNextStart()
         ' A fresh profile: no saved settings; each start makes its own settings object.

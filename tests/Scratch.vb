@@ -4,13 +4,13 @@ Imports System.Threading
 ''' test command sets up (HOME, TMPDIR, MONO_REGISTRY_PATH, stubs/ first on PATH).</summary>
 Public Module Scratch
 
-    ''' <summary>Starts the program; given a home, with that folder as its user profile; given
-    ''' options for mono, with what they print on its standard output.</summary>
-    Public Function StartProgram(exe As String, Optional home As String = Nothing, Optional monoOptions As String = "") As Process
+    ''' <summary>Starts the program with the arguments given; given a home, with that folder as its
+    ''' user profile; given options for mono, with what they print on its standard output.</summary>
+    Public Function StartProgram(exe As String, Optional home As String = Nothing, Optional monoOptions As String = "", Optional arguments As String = "") As Process
         If String.IsNullOrEmpty(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH")) Then
             Throw New InvalidOperationException("Run the tests with the README's command: HOME, TMPDIR and MONO_REGISTRY_PATH must point at a scratch folder.")
         End If
-        Dim info As New ProcessStartInfo("mono", monoOptions & " """ & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, exe) & """")
+        Dim info As New ProcessStartInfo("mono", monoOptions & " """ & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, exe) & """ " & arguments)
         info.UseShellExecute = False
         info.RedirectStandardOutput = monoOptions <> ""
         If home IsNot Nothing Then info.EnvironmentVariables("HOME") = home
