@@ -42,6 +42,13 @@ Public Class InstalledProgramsTests
         Return script
     End Function
 
+    ''' <summary>Closes the message box that is up, if one is (Mono's MessageBoxForm).</summary>
+    Private Shared Function CloseMessageBox() As Boolean
+        Dim box = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+        If box IsNot Nothing Then box.BeginInvoke(New MethodInvoker(AddressOf box.Close))
+        Return box IsNot Nothing
+    End Function
+
     <Fact>
     Public Sub M6_ListsProgramsAndUninstallsTheCheckedOneAndTheSelectedOne()
         Dim dotted = Path.Combine(Home, "app" & ChrW(17) & "d", "uninst-c" & ChrW(17) & "ZGZ")
@@ -71,6 +78,15 @@ Public Class InstalledProgramsTests
                    window.RemoveMenuItem.PerformClick()
                    Assert.Equal({"ProgC", "ProgD"}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
                End Sub)
+        ' An uninstaller that is gone: its error is shown and the program stays listed.
+        Dim closer = Threading.Tasks.Task.Run(Function() Scratch.WaitFor(AddressOf CloseMessageBox, 10))
+        Ui.Run(Sub()
+                   Dim list = Application.OpenForms.OfType(Of InstalledProgramsForm)().Single().ProgramListView
+                   list.Items(1).Selected = True
+                   Application.OpenForms.OfType(Of InstalledProgramsForm)().Single().RemoveMenuItem.PerformClick()
+                   Assert.Equal({"ProgC", "ProgD"}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+               End Sub)
+        Assert.True(closer.Result, "no message was shown")
         Assert.Equal("/XDa", File.ReadAllText(Path.Combine(Home, "uninst-proga.args")).Trim())
         Assert.Equal("/XDb", File.ReadAllText(Path.Combine(Home, "uninst-progb.args")).Trim())
     End Sub

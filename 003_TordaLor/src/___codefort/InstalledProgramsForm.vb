@@ -60,8 +60,12 @@ Public NotInheritable Class InstalledProgramsForm
                 processInfo.Arguments = PathChecks.SplitCommand(item.SubItems(5).Text)(1)
                 pross.StartInfo = processInfo
 
-                pross.Start()
-                pross.WaitForExit()
+                Try
+                    pross.Start()
+                    pross.WaitForExit()
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
             Next
 
             Me.ProgramListView.Items.Clear()
@@ -106,8 +110,12 @@ Public NotInheritable Class InstalledProgramsForm
             processinfo.Arguments = PathChecks.SplitCommand(Me.ProgramListView.SelectedItems.Item(0).SubItems(5).Text)(1)
             pross.StartInfo = processinfo
 
-            pross.Start()
-            pross.WaitForExit()
+            Try
+                pross.Start()
+                pross.WaitForExit()
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
 
             Me.ProgramListView.Items.Clear()
             IconList.Images.Clear()
