@@ -56,8 +56,9 @@ Public NotInheritable Class InstalledProgramsForm
             For Each item As ListViewItem In Me.ProgramListView.CheckedItems
                 Dim pross As New Process
                 Dim processInfo As New ProcessStartInfo
-                processInfo.FileName = PathChecks.SplitCommand(item.SubItems(5).Text)(0)
-                processInfo.Arguments = PathChecks.SplitCommand(item.SubItems(5).Text)(1)
+                Dim command As String() = PathChecks.SplitCommand(item.SubItems(5).Text)
+                processInfo.FileName = command(0)
+                processInfo.Arguments = command(1)
                 pross.StartInfo = processInfo
 
                 Try
@@ -106,8 +107,9 @@ Public NotInheritable Class InstalledProgramsForm
 
             Dim processinfo As New ProcessStartInfo
 
-            processinfo.FileName = PathChecks.SplitCommand(Me.ProgramListView.SelectedItems.Item(0).SubItems(5).Text)(0)
-            processinfo.Arguments = PathChecks.SplitCommand(Me.ProgramListView.SelectedItems.Item(0).SubItems(5).Text)(1)
+            Dim command As String() = PathChecks.SplitCommand(Me.ProgramListView.SelectedItems.Item(0).SubItems(5).Text)
+            processinfo.FileName = command(0)
+            processinfo.Arguments = command(1)
             pross.StartInfo = processinfo
 
             Try
