@@ -247,14 +247,14 @@ Partial Public NotInheritable Class Main
             For Each strSubKeyName As String In objRegKey.GetSubKeyNames
                 If Registry.LocalMachine.OpenSubKey(StringDecoder.Decode("lpykh~mzcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQcjQVQLK^SSc") & strSubKeyName) Is Nothing = True Then
                     If results = True Then
-                        Dim rescan As New ItemHolder14
+                        Dim rescan As New OrphanedMachineKeyItem
                         rescan.Item = New ListViewItem(strSubKeyName)
                         rescan.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
                         rescan.Item.SubItems.Add(StringDecoder.Decode(ChrW(13)))
                         Invoke(New VoidCallback(AddressOf rescan.Inserting))
                         Invoke(New VoidCallback(AddressOf IncrementItemCount15))
                     Else
-                        Dim rescan As New ItemHolder15
+                        Dim rescan As New OrphanedUserKeyItem
                         rescan.Item = New ListViewItem(strSubKeyName)
                         rescan.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
                         rescan.Item.SubItems.Add(StringDecoder.Decode(ChrW(12)))
@@ -266,13 +266,13 @@ Partial Public NotInheritable Class Main
         End If
     End Sub
     Private Sub ScanAppPaths()
-        Dim rescanValid As AppPathInvoker = Nothing
-        Dim rescanInvalid As AppPathInvoker.InvalidAppPathInvoker = Nothing
+        Dim rescanValid As MissingAppPathItem = Nothing
+        Dim rescanInvalid As MissingAppPathItem.UnnamedAppPathItem = Nothing
         Dim regkey As RegistryKey = (Registry.LocalMachine).OpenSubKey(StringDecoder.Decode("lPYKH^MZcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQc~OO" & ChrW(31) & "o^KWL"))
         If regkey IsNot Nothing Then
             Dim resultSet As Integer = 0
             For Each strSubKeyName As String In regkey.GetSubKeyNames
-                rescanValid = New AppPathInvoker(rescanValid)
+                rescanValid = New MissingAppPathItem(rescanValid)
                 Dim subkey As RegistryKey = regkey.OpenSubKey(strSubKeyName)
 
                 If subkey Is Nothing Then Continue For
@@ -282,7 +282,7 @@ Partial Public NotInheritable Class Main
                 Dim displayName As String = TryCast(subkey.GetValue(StringDecoder.Decode("")), String)
                 Dim uninstallCommand As String = TryCast(subkey.GetValue(StringDecoder.Decode("o^KW")), String)
                 If String.IsNullOrEmpty(displayName) Then
-                    rescanInvalid = New AppPathInvoker.InvalidAppPathInvoker(rescanInvalid)
+                    rescanInvalid = New MissingAppPathItem.UnnamedAppPathItem(rescanInvalid)
                     rescanInvalid.Item = New ListViewItem(strSubKeyName)
                     rescanInvalid.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "sP\^KVPQL"))
                     rescanInvalid.Item.SubItems.Add(StringDecoder.Decode(ChrW(11)))
@@ -330,7 +330,7 @@ Partial Public NotInheritable Class Main
         If regkey IsNot Nothing Then
             For Each strSubKeyName As String In regkey.GetValueNames
                 If PathChecks.PathExists(strSubKeyName) = False Then
-                    Dim rescan As New ItemHolder18
+                    Dim rescan As New MissingPathValueItem
                     rescan.Item = New ListViewItem(strSubKeyName)
                     rescan.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "sP\^KVPQL"))
                     rescan.Item.SubItems.Add(StringDecoder.Decode(ChrW(10)))

@@ -26,7 +26,7 @@ Partial Public NotInheritable Class Main
         For Each Registry0 As String In subKeyNames
             If IsKeyEmpty(shregRB.OpenSubKey(Registry0)) Then
                 If sectione = StringDecoder.Decode(Chr(14)) Then
-                    Dim programEntry As New InstalledProgramItem()
+                    Dim programEntry As New EmptyMachineKeyItem()
                     programEntry.Item = New ListViewItem(Registry0)
                     programEntry.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
                     programEntry.Item.SubItems.Add(StringDecoder.Decode(Chr(9)))
@@ -35,21 +35,21 @@ Partial Public NotInheritable Class Main
                     Me.Invoke(New VoidCallback(AddressOf programEntry.AddItem))
                     Me.Invoke(New VoidCallback(AddressOf IncrementItemCount20))
                 ElseIf sectione = StringDecoder.Decode(Chr(13)) Then
-                    Dim appPathEntry As New AppPathItem()
+                    Dim appPathEntry As New EmptyUserKeyItem()
                     appPathEntry.Item = New ListViewItem(Registry0)
                     appPathEntry.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
                     appPathEntry.Item.SubItems.Add(StringDecoder.Decode(Chr(8)))
                     Me.Invoke(New VoidCallback(AddressOf appPathEntry.AddItem))
                     Me.Invoke(New VoidCallback(AddressOf IncrementItemCount21))
                 ElseIf sectione = StringDecoder.Decode(Chr(12)) Then
-                    Dim holder21 As New ItemHolder21()
+                    Dim holder21 As New EmptyMachineWowKeyItem()
                     holder21.Item = New ListViewItem(Registry0)
                     holder21.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
                     holder21.Item.SubItems.Add(StringDecoder.Decode(Chr(7)))
                     Me.Invoke(New VoidCallback(AddressOf holder21.AddItem))
                     Me.Invoke(New VoidCallback(AddressOf IncrementItemCount22))
                 ElseIf sectione = StringDecoder.Decode(Chr(11)) Then
-                    Dim holder22 As New ItemHolder22()
+                    Dim holder22 As New EmptyUserWowKeyItem()
                     holder22.Item = New ListViewItem(Registry0)
                     holder22.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
                     holder22.Item.SubItems.Add(StringDecoder.Decode(Chr(6)))
@@ -77,7 +77,7 @@ Partial Public NotInheritable Class Main
 
                     If Not String.IsNullOrEmpty(softwarepath) AndAlso Not PathChecks.Exists(softwarepath) Then
 
-                        Dim entry As New ItemHolder23()
+                        Dim entry As New MissingDllItem()
                         entry.Item = New ListViewItem(softwarepath)
                         entry.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
                         entry.Item.SubItems.Add(StringDecoder.Decode(Chr(14) & Chr(15)))
@@ -152,7 +152,7 @@ Partial Public NotInheritable Class Main
 
                                 If Not File.Exists(objpath) Then
 
-                                    Dim entry As New ItemHolder25()
+                                    Dim entry As New MissingFontItem()
                                     entry.Item = New ListViewItem(s)
                                     entry.Item.SubItems.Add(StringDecoder.Decode("hVQ[PHL" & Chr(31) & "yPQKL"))
                                     entry.Item.SubItems.Add(StringDecoder.Decode(Chr(14) & Chr(13)))
@@ -187,7 +187,7 @@ Partial Public NotInheritable Class Main
                 If Not IsEntryPathValid(s, valueString) Then
 
                     If kexist Then
-                        Dim entry As New ItemHolder26()
+                        Dim entry As New MissingHtmlHelpFileItem()
                         entry.Item = New ListViewItem(s)
                         entry.Item.SubItems.Add(StringDecoder.Decode("wZSO" & Chr(31) & "yVSZL"))
                         entry.Item.SubItems.Add(StringDecoder.Decode(Chr(14) & Chr(12)))
@@ -195,7 +195,7 @@ Partial Public NotInheritable Class Main
                         Me.Invoke(New VoidCallback(AddressOf entry.AddItem))
                         Me.Invoke(New VoidCallback(AddressOf IncrementItemCount27))
                     Else
-                        Dim entry As New ItemHolder27()
+                        Dim entry As New MissingHelpFileItem()
                         entry.Item = New ListViewItem(s)
                         entry.Item.SubItems.Add(StringDecoder.Decode("wZSO" & Chr(31) & "yVSZL"))
                         entry.Item.SubItems.Add(StringDecoder.Decode(Chr(14) & Chr(11)))
@@ -252,7 +252,7 @@ Partial Public NotInheritable Class Main
                 If Regex.IsMatch(valueName, "[0-9]") Then
                     Dim valueString As String = ReadBinaryString(key.GetValue(valueName))
                     If Not String.IsNullOrEmpty(valueString) AndAlso Not PathChecks.Exists(String.Format("{0}\{1}.lnk", recent, valueString)) Then
-                        Dim entry As New ItemHolder28()
+                        Dim entry As New RecentDocumentItem()
                         entry.Item = New ListViewItem(name)
                         entry.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
                         entry.Item.SubItems.Add(StringDecoder.Decode(Chr(14) & Chr(10)))
@@ -306,7 +306,7 @@ Partial Public NotInheritable Class Main
                     If Not temp Is Nothing Then
                         Dim sound As String = TryCast(temp.GetValue(StringDecoder.Decode(Chr(0))), String)
                         If Not String.IsNullOrEmpty(sound) AndAlso Not PathChecks.Exists(sound) Then
-                            Dim entry As New ItemHolder29()
+                            Dim entry As New SoundItem()
                             entry.Item = New ListViewItem(sound)
                             entry.Item.SubItems.Add(StringDecoder.Decode("lPJQ[" & Chr(31) & "zIZQKL"))
                             entry.Item.SubItems.Add(StringDecoder.Decode(Chr(14) & Chr(9)))

@@ -42,10 +42,10 @@ Partial Public NotInheritable Class Main
                 Next
             End If
             If AppHost2.Options.opera Then
-                Dim operaEntry As ItemHolder02 = Nothing
+                Dim operaEntry As OperaItem = Nothing
                 For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & StringDecoder.Decode("cpOZM^" & ChrW(31) & "lPYKH^MZcpOZM^" & ChrW(31) & "lK^]SZ"), FileIO.SearchOption.SearchTopLevelOnly)
                     If FoundFile.ToLower.Contains("global_history.dat") Or FoundFile.ToLower.Contains("history.dat") Or FoundFile.ToLower.Contains("wand.dat") Or FoundFile.ToLower.Contains("search.ini") Then
-                        operaEntry = New ItemHolder02(operaEntry)
+                        operaEntry = New OperaItem(operaEntry)
                         Dim File As New FileInfo(FoundFile)
                         Dim fileSize As String = Convert.ToInt64(File.Length)
                         operaEntry.Item = New ListViewItem(FoundFile)
@@ -57,9 +57,9 @@ Partial Public NotInheritable Class Main
                 Next
             End If
             If AppHost2.Options.recfiles Then
-                Dim recentFileEntry As ItemHolder03 = Nothing
+                Dim recentFileEntry As RecentFileItem = Nothing
                 For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetRecentFilesPath(), FileIO.SearchOption.SearchAllSubDirectories)
-                    recentFileEntry = New ItemHolder03(recentFileEntry)
+                    recentFileEntry = New RecentFileItem(recentFileEntry)
                     Dim File As New FileInfo(FoundFile)
                     Dim fileSize As String = Convert.ToInt64(File.Length)
                     recentFileEntry.Item = New ListViewItem(FoundFile)
@@ -114,9 +114,9 @@ Partial Public NotInheritable Class Main
                 Dim shellAppType As Type = Type.GetTypeFromCLSID(New Guid("13709620-C279-11CE-A49E-444553540000"))
                 Dim shell As IRecycleBinShell = CType(Activator.CreateInstance(shellAppType), IRecycleBinShell)
                 Dim rb As ITitledObject = shell.[NameSpace](SpecialFolder.SpecialFolder10)
-                Dim recycleBinEntry As ItemHolder07 = Nothing
+                Dim recycleBinEntry As RecycleBinItem = Nothing
                 For Each RecycledItem As INamedItem In rb.GetHostedObject()
-                    recycleBinEntry = New ItemHolder07(recycleBinEntry)
+                    recycleBinEntry = New RecycleBinItem(recycleBinEntry)
                     Dim recycledItemSize As String = Convert.ToInt32(RecycledItem.Attributes)
                     recycleBinEntry.Item = New ListViewItem(RecycledItem.Path)
                     recycleBinEntry.Item.SubItems.Add(recycledItemSize)
@@ -169,7 +169,7 @@ Partial Public NotInheritable Class Main
                                         Invoke(New VoidCallback(AddressOf IncrementItemCount9))
                                     ElseIf lvc.SystemComponent = False Then
                                         If String.IsNullOrEmpty(lvc.DisplayName) = True AndAlso lvc.NoDisplay = False Then
-                                            Dim lvt11 As New ItemHolder09()
+                                            Dim lvt11 As New UnnamedProgramItem()
                                             lvt11.Item = New ListViewItem(subKeyName)
                                             lvt11.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
                                             lvt11.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
@@ -177,7 +177,7 @@ Partial Public NotInheritable Class Main
                                             Invoke(New VoidCallback(AddressOf IncrementItemCount10))
                                         Else
                                             If String.IsNullOrEmpty(lvc.UninstallPath) = False AndAlso PathChecks.UninstallerExists(lvc.UninstallPath) = False Then
-                                                Dim lvt10 As New ItemHolder10()
+                                                Dim lvt10 As New MissingUninstallerItem()
                                                 lvt10.Item = New ListViewItem(subKeyName)
                                                 lvt10.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
                                                 lvt10.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
@@ -185,7 +185,7 @@ Partial Public NotInheritable Class Main
                                                 Invoke(New VoidCallback(AddressOf IncrementItemCount11))
                                             End If
                                             If String.IsNullOrEmpty(lvc.ReleaseChannel) = False AndAlso PathChecks.DirectoryExists(lvc.ReleaseChannel) = False AndAlso PathChecks.FileExists(lvc.ReleaseChannel) = False Then
-                                                Dim lvt9 As New ItemHolder11()
+                                                Dim lvt9 As New MissingReleaseChannelItem()
                                                 lvt9.Item = New ListViewItem(subKeyName)
                                                 lvt9.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
                                                 lvt9.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
@@ -193,7 +193,7 @@ Partial Public NotInheritable Class Main
                                                 Invoke(New VoidCallback(AddressOf IncrementItemCount12))
                                             End If
                                             If String.IsNullOrEmpty(lvc.InstallDate) = False AndAlso PathChecks.DirectoryExists(lvc.InstallDate) = False AndAlso PathChecks.FileExists(lvc.InstallDate) = False Then
-                                                Dim lvt8 As New ItemHolder12()
+                                                Dim lvt8 As New MissingInstallDateItem()
                                                 lvt8.Item = New ListViewItem(subKeyName)
                                                 lvt8.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
                                                 lvt8.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
@@ -201,7 +201,7 @@ Partial Public NotInheritable Class Main
                                                 Invoke(New VoidCallback(AddressOf IncrementItemCount13))
                                             End If
                                             If lvc.HasPatch = True AndAlso String.IsNullOrEmpty(lvc.Note) = False AndAlso PathChecks.FileExists(lvc.Note) = False Then
-                                                Dim lvt7 As New ItemHolder13()
+                                                Dim lvt7 As New MissingNoteItem()
                                                 lvt7.Item = New ListViewItem(subKeyName)
                                                 lvt7.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
                                                 lvt7.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
