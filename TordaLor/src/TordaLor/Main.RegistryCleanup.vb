@@ -247,18 +247,18 @@ Partial Public NotInheritable Class Main
             For Each strSubKeyName As String In objRegKey.GetSubKeyNames
                 If Registry.LocalMachine.OpenSubKey(StringDecoder.Decode("lpykh~mzcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQcjQVQLK^SSc") & strSubKeyName) Is Nothing = True Then
                     If results = True Then
-                        Dim rescan As New OrphanedMachineKeyItem
-                        rescan.Item = New ListViewItem(strSubKeyName)
-                        rescan.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
-                        rescan.Item.SubItems.Add(StringDecoder.Decode(ChrW(13)))
-                        Invoke(New VoidCallback(AddressOf rescan.Inserting))
+                        Dim entry As New OrphanedMachineKeyItem
+                        entry.Item = New ListViewItem(strSubKeyName)
+                        entry.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                        entry.Item.SubItems.Add(StringDecoder.Decode(ChrW(13)))
+                        Invoke(New VoidCallback(AddressOf entry.Inserting))
                         Invoke(New VoidCallback(AddressOf IncrementItemCount15))
                     Else
-                        Dim rescan As New OrphanedUserKeyItem
-                        rescan.Item = New ListViewItem(strSubKeyName)
-                        rescan.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
-                        rescan.Item.SubItems.Add(StringDecoder.Decode(ChrW(12)))
-                        Invoke(New VoidCallback(AddressOf rescan.Inserting))
+                        Dim entry As New OrphanedUserKeyItem
+                        entry.Item = New ListViewItem(strSubKeyName)
+                        entry.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                        entry.Item.SubItems.Add(StringDecoder.Decode(ChrW(12)))
+                        Invoke(New VoidCallback(AddressOf entry.Inserting))
                         Invoke(New VoidCallback(AddressOf IncrementItemCount16))
                     End If
                 End If
@@ -266,13 +266,13 @@ Partial Public NotInheritable Class Main
         End If
     End Sub
     Private Sub ScanAppPaths()
-        Dim rescanValid As MissingAppPathItem = Nothing
-        Dim rescanInvalid As MissingAppPathItem.UnnamedAppPathItem = Nothing
+        Dim missingEntry As MissingAppPathItem = Nothing
+        Dim unnamedEntry As MissingAppPathItem.UnnamedAppPathItem = Nothing
         Dim regkey As RegistryKey = (Registry.LocalMachine).OpenSubKey(StringDecoder.Decode("lPYKH^MZcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQc~OO" & ChrW(31) & "o^KWL"))
         If regkey IsNot Nothing Then
             Dim resultSet As Integer = 0
             For Each strSubKeyName As String In regkey.GetSubKeyNames
-                rescanValid = New MissingAppPathItem(rescanValid)
+                missingEntry = New MissingAppPathItem(missingEntry)
                 Dim subkey As RegistryKey = regkey.OpenSubKey(strSubKeyName)
 
                 If subkey Is Nothing Then Continue For
@@ -282,11 +282,11 @@ Partial Public NotInheritable Class Main
                 Dim displayName As String = TryCast(subkey.GetValue(StringDecoder.Decode("")), String)
                 Dim uninstallCommand As String = TryCast(subkey.GetValue(StringDecoder.Decode("o^KW")), String)
                 If String.IsNullOrEmpty(displayName) Then
-                    rescanInvalid = New MissingAppPathItem.UnnamedAppPathItem(rescanInvalid)
-                    rescanInvalid.Item = New ListViewItem(strSubKeyName)
-                    rescanInvalid.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "sP\^KVPQL"))
-                    rescanInvalid.Item.SubItems.Add(StringDecoder.Decode(ChrW(11)))
-                    Invoke(New VoidCallback(AddressOf rescanInvalid.Inserting))
+                    unnamedEntry = New MissingAppPathItem.UnnamedAppPathItem(unnamedEntry)
+                    unnamedEntry.Item = New ListViewItem(strSubKeyName)
+                    unnamedEntry.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "sP\^KVPQL"))
+                    unnamedEntry.Item.SubItems.Add(StringDecoder.Decode(ChrW(11)))
+                    Invoke(New VoidCallback(AddressOf unnamedEntry.Inserting))
                     Invoke(New VoidCallback(AddressOf IncrementItemCount17))
                     Continue For
                 End If
@@ -311,10 +311,10 @@ Partial Public NotInheritable Class Main
                 End If
 
                 ' IF PROGRAM FOLDER DOENST EXISTS.
-                rescanValid.Item = New ListViewItem(strSubKeyName)
-                rescanValid.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "sP\^KVPQL"))
-                rescanValid.Item.SubItems.Add(StringDecoder.Decode(ChrW(11)))
-                Invoke(New VoidCallback(AddressOf rescanValid.Inserting))
+                missingEntry.Item = New ListViewItem(strSubKeyName)
+                missingEntry.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "sP\^KVPQL"))
+                missingEntry.Item.SubItems.Add(StringDecoder.Decode(ChrW(11)))
+                Invoke(New VoidCallback(AddressOf missingEntry.Inserting))
                 Invoke(New VoidCallback(AddressOf IncrementItemCount18))
 
             Next
@@ -330,12 +330,12 @@ Partial Public NotInheritable Class Main
         If regkey IsNot Nothing Then
             For Each strSubKeyName As String In regkey.GetValueNames
                 If PathChecks.PathExists(strSubKeyName) = False Then
-                    Dim rescan As New MissingPathValueItem
-                    rescan.Item = New ListViewItem(strSubKeyName)
-                    rescan.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "sP\^KVPQL"))
-                    rescan.Item.SubItems.Add(StringDecoder.Decode(ChrW(10)))
+                    Dim entry As New MissingPathValueItem
+                    entry.Item = New ListViewItem(strSubKeyName)
+                    entry.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "sP\^KVPQL"))
+                    entry.Item.SubItems.Add(StringDecoder.Decode(ChrW(10)))
 
-                    Invoke(New VoidCallback(AddressOf rescan.Inserting))
+                    Invoke(New VoidCallback(AddressOf entry.Inserting))
                     Invoke(New VoidCallback(AddressOf IncrementItemCount19))
                 End If
             Next

@@ -15,51 +15,51 @@ Partial Public NotInheritable Class Main
 
 #Region " Registry Scans "
 
-    Private Sub ScanSubKeyEntries(shregRB As RegistryKey, sectione As String)
+    Private Sub ScanSubKeyEntries(parentKey As RegistryKey, section As String)
 
-        If shregRB Is Nothing Then
+        If parentKey Is Nothing Then
             Return
         End If
 
-        Dim subKeyNames As String() = shregRB.GetSubKeyNames()
+        Dim subKeyNames As String() = parentKey.GetSubKeyNames()
 
-        For Each Registry0 As String In subKeyNames
-            If IsKeyEmpty(shregRB.OpenSubKey(Registry0)) Then
-                If sectione = StringDecoder.Decode(Chr(14)) Then
-                    Dim programEntry As New EmptyMachineKeyItem()
-                    programEntry.Item = New ListViewItem(Registry0)
-                    programEntry.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
-                    programEntry.Item.SubItems.Add(StringDecoder.Decode(Chr(9)))
+        For Each subKeyName As String In subKeyNames
+            If IsKeyEmpty(parentKey.OpenSubKey(subKeyName)) Then
+                If section = StringDecoder.Decode(Chr(14)) Then
+                    Dim entry As New EmptyMachineKeyItem()
+                    entry.Item = New ListViewItem(subKeyName)
+                    entry.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
+                    entry.Item.SubItems.Add(StringDecoder.Decode(Chr(9)))
 
 
-                    Me.Invoke(New VoidCallback(AddressOf programEntry.AddItem))
+                    Me.Invoke(New VoidCallback(AddressOf entry.AddItem))
                     Me.Invoke(New VoidCallback(AddressOf IncrementItemCount20))
-                ElseIf sectione = StringDecoder.Decode(Chr(13)) Then
-                    Dim appPathEntry As New EmptyUserKeyItem()
-                    appPathEntry.Item = New ListViewItem(Registry0)
-                    appPathEntry.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
-                    appPathEntry.Item.SubItems.Add(StringDecoder.Decode(Chr(8)))
-                    Me.Invoke(New VoidCallback(AddressOf appPathEntry.AddItem))
+                ElseIf section = StringDecoder.Decode(Chr(13)) Then
+                    Dim entry As New EmptyUserKeyItem()
+                    entry.Item = New ListViewItem(subKeyName)
+                    entry.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
+                    entry.Item.SubItems.Add(StringDecoder.Decode(Chr(8)))
+                    Me.Invoke(New VoidCallback(AddressOf entry.AddItem))
                     Me.Invoke(New VoidCallback(AddressOf IncrementItemCount21))
-                ElseIf sectione = StringDecoder.Decode(Chr(12)) Then
-                    Dim holder21 As New EmptyMachineWowKeyItem()
-                    holder21.Item = New ListViewItem(Registry0)
-                    holder21.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
-                    holder21.Item.SubItems.Add(StringDecoder.Decode(Chr(7)))
-                    Me.Invoke(New VoidCallback(AddressOf holder21.AddItem))
+                ElseIf section = StringDecoder.Decode(Chr(12)) Then
+                    Dim entry As New EmptyMachineWowKeyItem()
+                    entry.Item = New ListViewItem(subKeyName)
+                    entry.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
+                    entry.Item.SubItems.Add(StringDecoder.Decode(Chr(7)))
+                    Me.Invoke(New VoidCallback(AddressOf entry.AddItem))
                     Me.Invoke(New VoidCallback(AddressOf IncrementItemCount22))
-                ElseIf sectione = StringDecoder.Decode(Chr(11)) Then
-                    Dim holder22 As New EmptyUserWowKeyItem()
-                    holder22.Item = New ListViewItem(Registry0)
-                    holder22.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
-                    holder22.Item.SubItems.Add(StringDecoder.Decode(Chr(6)))
-                    Me.Invoke(New VoidCallback(AddressOf holder22.AddItem))
+                ElseIf section = StringDecoder.Decode(Chr(11)) Then
+                    Dim entry As New EmptyUserWowKeyItem()
+                    entry.Item = New ListViewItem(subKeyName)
+                    entry.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
+                    entry.Item.SubItems.Add(StringDecoder.Decode(Chr(6)))
+                    Me.Invoke(New VoidCallback(AddressOf entry.AddItem))
                     Me.Invoke(New VoidCallback(AddressOf IncrementItemCount23))
                 End If
             End If
         Next
 
-        shregRB.Close()
+        parentKey.Close()
     End Sub
 
     Private Sub ScanLocalMachineValues()
@@ -100,15 +100,15 @@ Partial Public NotInheritable Class Main
     Private Sub Drivers()
 
         Try
-            Using changeme0 As RegistryKey = Registry.LocalMachine.OpenSubKey(StringDecoder.Decode("lpykh~mzcrV\MPLPYKchVQ[PHL" & Chr(31) & "qkc|JMMZQKiZMLVPQc{MVIZML" & Chr(12) & Chr(13)))
+            Using driversKey As RegistryKey = Registry.LocalMachine.OpenSubKey(StringDecoder.Decode("lpykh~mzcrV\MPLPYKchVQ[PHL" & Chr(31) & "qkc|JMMZQKiZMLVPQc{MVIZML" & Chr(12) & Chr(13)))
 
-                If Not changeme0 Is Nothing Then
+                If Not driversKey Is Nothing Then
 
-                    Dim valueNames As String() = changeme0.GetValueNames()
+                    Dim valueNames As String() = driversKey.GetValueNames()
 
                     For Each s As String In valueNames
 
-                        Dim valueString As String = TryCast(changeme0.GetValue(s), String)
+                        Dim valueString As String = TryCast(driversKey.GetValue(s), String)
 
                         If Not String.IsNullOrEmpty(valueString) AndAlso Not PathChecks.Exists(valueString) Then
 
@@ -131,14 +131,14 @@ Partial Public NotInheritable Class Main
     End Sub
 
     Private Sub ScanMissingSpecialFolderFiles()
-        Dim fichierInt As New StringBuilder(260)
+        Dim fontsFolder As New StringBuilder(260)
 
         Try
             Using myKey As RegistryKey = Registry.LocalMachine.OpenSubKey(StringDecoder.Decode("lPYKH^MZcrV\MPLPYKchVQ[PHL" & Chr(31) & "qkc|JMMZQKiZMLVPQcyPQKL"))
 
                 If myKey IsNot Nothing Then
 
-                    If SHGetSpecialFolderPath(IntPtr.Zero, fichierInt, StateTwenty, False) Then
+                    If SHGetSpecialFolderPath(IntPtr.Zero, fontsFolder, StateTwenty, False) Then
 
                         Dim valueNames As String() = myKey.GetValueNames()
 
@@ -148,7 +148,7 @@ Partial Public NotInheritable Class Main
 
                             If Not String.IsNullOrEmpty(valueString) AndAlso Not PathChecks.Exists(valueString) Then
 
-                                Dim objpath As String = String.Format("{0}\{1}", fichierInt.ToString(), valueString)
+                                Dim objpath As String = String.Format("{0}\{1}", fontsFolder.ToString(), valueString)
 
                                 If Not File.Exists(objpath) Then
 
@@ -174,7 +174,7 @@ Partial Public NotInheritable Class Main
         End Try
     End Sub
 
-    Private Sub ScanStartupValues(regKey As RegistryKey, kexist As Boolean)
+    Private Sub ScanStartupValues(regKey As RegistryKey, htmlHelp As Boolean)
 
         If regKey IsNot Nothing Then
 
@@ -186,7 +186,7 @@ Partial Public NotInheritable Class Main
 
                 If Not IsEntryPathValid(s, valueString) Then
 
-                    If kexist Then
+                    If htmlHelp Then
                         Dim entry As New MissingHtmlHelpFileItem()
                         entry.Item = New ListViewItem(s)
                         entry.Item.SubItems.Add(StringDecoder.Decode("wZSO" & Chr(31) & "yVSZL"))
@@ -292,17 +292,17 @@ Partial Public NotInheritable Class Main
     End Sub
 
 
-    Private Sub ScanNestedKeys(shregRB As RegistryKey)
+    Private Sub ScanNestedKeys(parentKey As RegistryKey)
 
-        If shregRB IsNot Nothing Then
+        If parentKey IsNot Nothing Then
 
-            Dim nestedKeyNames As String() = shregRB.GetSubKeyNames()
+            Dim nestedKeyNames As String() = parentKey.GetSubKeyNames()
             Dim subkeyName As String
             Dim temp As RegistryKey
 
             For Each subkeyName In nestedKeyNames
                 If subkeyName.CompareTo(StringDecoder.Decode(Chr(0))) = 0 OrElse subkeyName.CompareTo(StringDecoder.Decode(Chr(17) & "rP[VYVZ[")) = 0 Then
-                    temp = shregRB.OpenSubKey(subkeyName)
+                    temp = parentKey.OpenSubKey(subkeyName)
                     If Not temp Is Nothing Then
                         Dim sound As String = TryCast(temp.GetValue(StringDecoder.Decode(Chr(0))), String)
                         If Not String.IsNullOrEmpty(sound) AndAlso Not PathChecks.Exists(sound) Then
@@ -318,12 +318,12 @@ Partial Public NotInheritable Class Main
                     End If
                 Else
                     If Not String.IsNullOrEmpty(subkeyName) Then
-                        Dim temp2 As RegistryKey = shregRB.OpenSubKey(subkeyName)
+                        Dim temp2 As RegistryKey = parentKey.OpenSubKey(subkeyName)
                         If Not temp2 Is Nothing Then ScanNestedKeys(temp2)
                     End If
                 End If
             Next
-            shregRB.Close()
+            parentKey.Close()
         End If
 
     End Sub

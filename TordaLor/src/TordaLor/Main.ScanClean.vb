@@ -113,9 +113,9 @@ Partial Public NotInheritable Class Main
             If AppHost2.Options.recbin Then
                 Dim shellAppType As Type = Type.GetTypeFromCLSID(New Guid("13709620-C279-11CE-A49E-444553540000"))
                 Dim shell As IRecycleBinShell = CType(Activator.CreateInstance(shellAppType), IRecycleBinShell)
-                Dim rb As ITitledObject = shell.[NameSpace](SpecialFolder.SpecialFolder10)
+                Dim recycleBin As ITitledObject = shell.[NameSpace](SpecialFolder.SpecialFolder10)
                 Dim recycleBinEntry As RecycleBinItem = Nothing
-                For Each RecycledItem As INamedItem In rb.GetHostedObject()
+                For Each RecycledItem As INamedItem In recycleBin.GetHostedObject()
                     recycleBinEntry = New RecycleBinItem(recycleBinEntry)
                     Dim recycledItemSize As String = Convert.ToInt32(RecycledItem.Attributes)
                     recycleBinEntry.Item = New ListViewItem(RecycledItem.Path)
@@ -159,53 +159,53 @@ Partial Public NotInheritable Class Main
                         For Each subKeyName As String In subKeyNames
                             Using currentRegistryKey = parentRegistryKey.OpenSubKey(subKeyName)
                                 If currentRegistryKey Is Nothing = False Then
-                                    Dim lvc As New InstalledProgram(currentRegistryKey)
+                                    Dim program As New InstalledProgram(currentRegistryKey)
                                     If currentRegistryKey.ValueCount <= 0 Then
-                                        Dim lvt12 As New EmptyRegistryKeyItem()
-                                        lvt12.Item = New ListViewItem(subKeyName)
-                                        lvt12.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
-                                        lvt12.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
-                                        Invoke(New VoidCallback(AddressOf lvt12.AddItem))
+                                        Dim entry As New EmptyRegistryKeyItem()
+                                        entry.Item = New ListViewItem(subKeyName)
+                                        entry.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                                        entry.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
+                                        Invoke(New VoidCallback(AddressOf entry.AddItem))
                                         Invoke(New VoidCallback(AddressOf IncrementItemCount9))
-                                    ElseIf lvc.SystemComponent = False Then
-                                        If String.IsNullOrEmpty(lvc.DisplayName) = True AndAlso lvc.NoDisplay = False Then
-                                            Dim lvt11 As New UnnamedProgramItem()
-                                            lvt11.Item = New ListViewItem(subKeyName)
-                                            lvt11.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
-                                            lvt11.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
-                                            Invoke(New VoidCallback(AddressOf lvt11.AddItem))
+                                    ElseIf program.SystemComponent = False Then
+                                        If String.IsNullOrEmpty(program.DisplayName) = True AndAlso program.NoDisplay = False Then
+                                            Dim entry As New UnnamedProgramItem()
+                                            entry.Item = New ListViewItem(subKeyName)
+                                            entry.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                                            entry.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
+                                            Invoke(New VoidCallback(AddressOf entry.AddItem))
                                             Invoke(New VoidCallback(AddressOf IncrementItemCount10))
                                         Else
-                                            If String.IsNullOrEmpty(lvc.UninstallPath) = False AndAlso PathChecks.UninstallerExists(lvc.UninstallPath) = False Then
-                                                Dim lvt10 As New MissingUninstallerItem()
-                                                lvt10.Item = New ListViewItem(subKeyName)
-                                                lvt10.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
-                                                lvt10.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
-                                                Invoke(New VoidCallback(AddressOf lvt10.AddItem))
+                                            If String.IsNullOrEmpty(program.UninstallPath) = False AndAlso PathChecks.UninstallerExists(program.UninstallPath) = False Then
+                                                Dim entry As New MissingUninstallerItem()
+                                                entry.Item = New ListViewItem(subKeyName)
+                                                entry.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                                                entry.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
+                                                Invoke(New VoidCallback(AddressOf entry.AddItem))
                                                 Invoke(New VoidCallback(AddressOf IncrementItemCount11))
                                             End If
-                                            If String.IsNullOrEmpty(lvc.ReleaseChannel) = False AndAlso PathChecks.DirectoryExists(lvc.ReleaseChannel) = False AndAlso PathChecks.FileExists(lvc.ReleaseChannel) = False Then
-                                                Dim lvt9 As New MissingReleaseChannelItem()
-                                                lvt9.Item = New ListViewItem(subKeyName)
-                                                lvt9.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
-                                                lvt9.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
-                                                Invoke(New VoidCallback(AddressOf lvt9.AddItem))
+                                            If String.IsNullOrEmpty(program.ReleaseChannel) = False AndAlso PathChecks.DirectoryExists(program.ReleaseChannel) = False AndAlso PathChecks.FileExists(program.ReleaseChannel) = False Then
+                                                Dim entry As New MissingReleaseChannelItem()
+                                                entry.Item = New ListViewItem(subKeyName)
+                                                entry.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                                                entry.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
+                                                Invoke(New VoidCallback(AddressOf entry.AddItem))
                                                 Invoke(New VoidCallback(AddressOf IncrementItemCount12))
                                             End If
-                                            If String.IsNullOrEmpty(lvc.InstallDate) = False AndAlso PathChecks.DirectoryExists(lvc.InstallDate) = False AndAlso PathChecks.FileExists(lvc.InstallDate) = False Then
-                                                Dim lvt8 As New MissingInstallDateItem()
-                                                lvt8.Item = New ListViewItem(subKeyName)
-                                                lvt8.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
-                                                lvt8.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
-                                                Invoke(New VoidCallback(AddressOf lvt8.AddItem))
+                                            If String.IsNullOrEmpty(program.InstallDate) = False AndAlso PathChecks.DirectoryExists(program.InstallDate) = False AndAlso PathChecks.FileExists(program.InstallDate) = False Then
+                                                Dim entry As New MissingInstallDateItem()
+                                                entry.Item = New ListViewItem(subKeyName)
+                                                entry.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                                                entry.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
+                                                Invoke(New VoidCallback(AddressOf entry.AddItem))
                                                 Invoke(New VoidCallback(AddressOf IncrementItemCount13))
                                             End If
-                                            If lvc.HasPatch = True AndAlso String.IsNullOrEmpty(lvc.Note) = False AndAlso PathChecks.FileExists(lvc.Note) = False Then
-                                                Dim lvt7 As New MissingNoteItem()
-                                                lvt7.Item = New ListViewItem(subKeyName)
-                                                lvt7.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
-                                                lvt7.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
-                                                Invoke(New VoidCallback(AddressOf lvt7.AddItem))
+                                            If program.HasPatch = True AndAlso String.IsNullOrEmpty(program.Note) = False AndAlso PathChecks.FileExists(program.Note) = False Then
+                                                Dim entry As New MissingNoteItem()
+                                                entry.Item = New ListViewItem(subKeyName)
+                                                entry.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "vQYPMR^KVPQ"))
+                                                entry.Item.SubItems.Add(StringDecoder.Decode(ChrW(14)))
+                                                Invoke(New VoidCallback(AddressOf entry.AddItem))
                                                 Invoke(New VoidCallback(AddressOf IncrementItemCount14))
                                             End If
                                         End If
