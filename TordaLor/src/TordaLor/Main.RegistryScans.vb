@@ -476,15 +476,15 @@ Partial Public NotInheritable Class Main
         _itemCountText = CStr(CDbl(_itemCountText) + 1)
     End Sub
 
-    Private Sub StartAdxPhase()
+    Private Sub RunCheckAllItems()
         CheckAllItems()
     End Sub
 
-    Private Sub StartAdtPhase()
+    Private Sub RunEmptyRecycleBin()
         EmptyRecycleBin()
     End Sub
 
-    Private Sub StartAdsPhase()
+    Private Sub RunDeleteCheckedRegistryEntries()
         DeleteCheckedRegistryEntries()
     End Sub
 
@@ -508,7 +508,7 @@ Partial Public NotInheritable Class Main
         AppHost.Forms.ReportWindow.Show()
     End Sub
 
-    Private Sub StartAdrPhase()
+    Private Sub RunRefreshLastUpdateStatus()
         RefreshLastUpdateStatus()
     End Sub
 

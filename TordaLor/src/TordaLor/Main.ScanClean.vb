@@ -14,7 +14,7 @@ Partial Public NotInheritable Class Main
     Public Sub CollectTraces()
         On Error Resume Next
         Invoke(New VoidCallback(AddressOf RunPendingAction))
-        If _recycleBinStatus Then
+        If _privacyEnabled Then
             If AppHost2.Options.firefox Then
                 Dim firefoxEntry As FirefoxItem = Nothing
                 For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetFireFoxProfilePath(), FileIO.SearchOption.SearchAllSubDirectories)
@@ -271,7 +271,7 @@ Partial Public NotInheritable Class Main
             End If
         Catch ex As Exception
         End Try
-        Invoke(New VoidCallback(AddressOf StartAdxPhase))
+        Invoke(New VoidCallback(AddressOf RunCheckAllItems))
     End Sub
 
     Private Sub DeleteTempDatabase()
@@ -282,7 +282,7 @@ Partial Public NotInheritable Class Main
     End Sub
 
     Private Sub KillBrowsersAndClean()
-        If _recycleBinStatus Then
+        If _privacyEnabled Then
             Try
                 If AppHost2.Options.firefox Then
                     Dim firefoxFound As Boolean = False
@@ -361,7 +361,7 @@ Partial Public NotInheritable Class Main
     Private Sub RunCleanupThread()
         On Error Resume Next
         KillBrowsersAndClean()
-        If _recycleBinStatus Then
+        If _privacyEnabled Then
             If AppHost2.Options.opera Then
                 For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & StringDecoder.Decode("cpOZM^" & ChrW(31) & "lPYKH^MZcpOZM^" & ChrW(31) & "lK^]SZ"), FileIO.SearchOption.SearchTopLevelOnly)
                     If FoundFile.ToLower.Contains("global_history.dat") Or FoundFile.ToLower.Contains("history.dat") Or FoundFile.ToLower.Contains("wand.dat") Or FoundFile.ToLower.Contains("search.ini") Then
@@ -373,11 +373,11 @@ Partial Public NotInheritable Class Main
         End If
         If _tempFilesEnabled Then
             If AppHost2.Options.recbin Then
-                Invoke(New VoidCallback(AddressOf StartAdtPhase))
+                Invoke(New VoidCallback(AddressOf RunEmptyRecycleBin))
             End If
         End If
         If _registryEnabled Then
-            Invoke(New VoidCallback(AddressOf StartAdsPhase))
+            Invoke(New VoidCallback(AddressOf RunDeleteCheckedRegistryEntries))
         End If
         Invoke(New VoidCallback(AddressOf StopScanTimer))
         Invoke(New VoidCallback(AddressOf StopProgressIndicator))
@@ -385,7 +385,7 @@ Partial Public NotInheritable Class Main
         Invoke(New VoidCallback(AddressOf SetFinalStatusText))
         Invoke(New VoidCallback(AddressOf ShowReportWindow))
         AppHost2.Options.lasts = CStr(DateTime.Now)
-        Invoke(New VoidCallback(AddressOf StartAdrPhase))
+        Invoke(New VoidCallback(AddressOf RunRefreshLastUpdateStatus))
         If AppHost2.Options.shutdownclean Then
             Shell("shutdown -s -t 00", AppWinStyle.Hide)
         End If

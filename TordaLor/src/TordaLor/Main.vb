@@ -158,7 +158,7 @@ Partial Public NotInheritable Class Main
     ''' The Boolean False is implicitly converted, so this flag holds the text "False", and any
     ''' check on it compares text rather than a Boolean.
     ''' </summary>
-    Dim _recycleBinStatus As String = False
+    Dim _privacyEnabled As String = False
     Dim _tempFilesEnabled As String = False
     Dim _registryEnabled As String = False
     Private Const StateOne As Integer = 1
