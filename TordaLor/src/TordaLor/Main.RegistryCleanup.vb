@@ -238,7 +238,7 @@ Partial Public NotInheritable Class Main
 
     Private Sub EmptyRecycleBin()
         Dim win = Me.Handle.ToInt32()
-        SHEmptyRecycleBin(win, StringDecoder.Decode(""), &H4 Or &H1)
+        SHEmptyRecycleBin(win, StringDecoder.Decode(""), SHERB_NOSOUND Or SHERB_NOCONFIRMATION)
         Call SHUpdateRecycleBinIcon()
     End Sub
 

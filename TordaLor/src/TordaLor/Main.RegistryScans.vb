@@ -138,7 +138,7 @@ Partial Public NotInheritable Class Main
 
                 If myKey IsNot Nothing Then
 
-                    If SHGetSpecialFolderPath(IntPtr.Zero, fontsFolder, StateTwenty, False) Then
+                    If SHGetSpecialFolderPath(IntPtr.Zero, fontsFolder, CSIDL_FONTS, False) Then
 
                         Dim valueNames As String() = myKey.GetValueNames()
 

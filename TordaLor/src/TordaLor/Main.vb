@@ -161,10 +161,10 @@ Partial Public NotInheritable Class Main
     Dim _privacyEnabled As String = False
     Dim _tempFilesEnabled As String = False
     Dim _registryEnabled As String = False
-    Private Const StateOne As Integer = 1
-    Private Const StateTwo As Integer = 2
-    Private Const StateFour As Integer = 4
-    Private Const StateTwenty As Integer = 20
+    Private Const SHERB_NOCONFIRMATION As Integer = 1
+    Private Const SHERB_NOPROGRESSUI As Integer = 2
+    Private Const SHERB_NOSOUND As Integer = 4
+    Private Const CSIDL_FONTS As Integer = 20
 
     Public Sub New()
         InitializeComponent()
