@@ -17,7 +17,7 @@ Partial Public NotInheritable Class Main
         If _privacyEnabled Then
             If AppHost2.Options.firefox Then
                 Dim firefoxEntry As FirefoxItem = Nothing
-                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetFireFoxProfilePath(), FileIO.SearchOption.SearchAllSubDirectories)
+                For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Bootstrap.GetFireFoxProfilePath(), FileIO.SearchOption.SearchAllSubDirectories)
                     firefoxEntry = New FirefoxItem(firefoxEntry)
                     Dim File As New FileInfo(FoundFile)
                     Dim fileSize As String = Convert.ToInt64(File.Length)
@@ -30,7 +30,7 @@ Partial Public NotInheritable Class Main
             End If
             If AppHost2.Options.chrome Then
                 Dim chromeEntry As ChromeItem = Nothing
-                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetGoogleChromeProfilePath(), FileIO.SearchOption.SearchAllSubDirectories)
+                For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Bootstrap.GetGoogleChromeProfilePath(), FileIO.SearchOption.SearchAllSubDirectories)
                     chromeEntry = New ChromeItem(chromeEntry)
                     Dim File As New FileInfo(FoundFile)
                     Dim fileSize As String = Convert.ToInt64(File.Length)
@@ -43,7 +43,7 @@ Partial Public NotInheritable Class Main
             End If
             If AppHost2.Options.opera Then
                 Dim operaEntry As OperaItem = Nothing
-                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & StringDecoder.Decode("cpOZM^" & ChrW(31) & "lPYKH^MZcpOZM^" & ChrW(31) & "lK^]SZ"), FileIO.SearchOption.SearchTopLevelOnly)
+                For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & StringDecoder.Decode("cpOZM^" & ChrW(31) & "lPYKH^MZcpOZM^" & ChrW(31) & "lK^]SZ"), FileIO.SearchOption.SearchTopLevelOnly)
                     If FoundFile.ToLower.Contains("global_history.dat") Or FoundFile.ToLower.Contains("history.dat") Or FoundFile.ToLower.Contains("wand.dat") Or FoundFile.ToLower.Contains("search.ini") Then
                         operaEntry = New OperaItem(operaEntry)
                         Dim File As New FileInfo(FoundFile)
@@ -58,7 +58,7 @@ Partial Public NotInheritable Class Main
             End If
             If AppHost2.Options.recfiles Then
                 Dim recentFileEntry As RecentFileItem = Nothing
-                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetRecentFilesPath(), FileIO.SearchOption.SearchAllSubDirectories)
+                For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Bootstrap.GetRecentFilesPath(), FileIO.SearchOption.SearchAllSubDirectories)
                     recentFileEntry = New RecentFileItem(recentFileEntry)
                     Dim File As New FileInfo(FoundFile)
                     Dim fileSize As String = Convert.ToInt64(File.Length)
@@ -71,7 +71,7 @@ Partial Public NotInheritable Class Main
             End If
             If AppHost2.Options.cookies Then
                 Dim cookieEntry As CookieItem = Nothing
-                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetCookiesPath(), FileIO.SearchOption.SearchAllSubDirectories)
+                For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Bootstrap.GetCookiesPath(), FileIO.SearchOption.SearchAllSubDirectories)
                     cookieEntry = New CookieItem(cookieEntry)
                     Dim File As New FileInfo(FoundFile)
                     Dim fileSize As String = Convert.ToInt64(File.Length)
@@ -84,7 +84,7 @@ Partial Public NotInheritable Class Main
             End If
             If AppHost2.Options.history Then
                 Dim historyEntry As HistoryItem = Nothing
-                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetHistoryPath(), FileIO.SearchOption.SearchAllSubDirectories)
+                For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Bootstrap.GetHistoryPath(), FileIO.SearchOption.SearchAllSubDirectories)
                     historyEntry = New HistoryItem(historyEntry)
                     Dim File As New FileInfo(FoundFile)
                     Dim fileSize As String = Convert.ToInt64(File.Length)
@@ -99,7 +99,7 @@ Partial Public NotInheritable Class Main
         If _tempFilesEnabled Then
             If AppHost2.Options.cache Then
                 Dim cacheEntry As CacheItem = Nothing
-                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Bootstrap.GetInternetCachePath(), FileIO.SearchOption.SearchAllSubDirectories)
+                For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Bootstrap.GetInternetCachePath(), FileIO.SearchOption.SearchAllSubDirectories)
                     cacheEntry = New CacheItem(cacheEntry)
                     Dim File As New FileInfo(FoundFile)
                     Dim fileSize As String = Convert.ToInt64(File.Length)
@@ -363,7 +363,7 @@ Partial Public NotInheritable Class Main
         KillBrowsersAndClean()
         If _privacyEnabled Then
             If AppHost2.Options.opera Then
-                For Each FoundFile As String In AppHost.FileSystemAccess.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & StringDecoder.Decode("cpOZM^" & ChrW(31) & "lPYKH^MZcpOZM^" & ChrW(31) & "lK^]SZ"), FileIO.SearchOption.SearchTopLevelOnly)
+                For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & StringDecoder.Decode("cpOZM^" & ChrW(31) & "lPYKH^MZcpOZM^" & ChrW(31) & "lK^]SZ"), FileIO.SearchOption.SearchTopLevelOnly)
                     If FoundFile.ToLower.Contains("global_history.dat") Or FoundFile.ToLower.Contains("history.dat") Or FoundFile.ToLower.Contains("wand.dat") Or FoundFile.ToLower.Contains("search.ini") Then
                         File.Delete(FoundFile)
                     End If

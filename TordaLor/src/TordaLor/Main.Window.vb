@@ -142,7 +142,7 @@ Partial Public NotInheritable Class Main
             End If
 
             If AppHost2.Options.startup Then
-                Dim ver = AppHost.FileSystemAccess.Info.OSFullName
+                Dim ver = My.Computer.Info.OSFullName
                 If ver.Contains(StringDecoder.Decode("go")) Then
                     ConfigureLegacyStartup()
                 Else

@@ -1,12 +1,6 @@
 Namespace ___codefort
-''' <summary>The program's host objects: My.Computer and the default instances of its forms.</summary>
+''' <summary>The default instances of the program's forms.</summary>
 Friend NotInheritable Class AppHost
-
-    Public Shared ReadOnly Property FileSystemAccess As Microsoft.VisualBasic.Devices.Computer
-        Get
-            Return My.Computer
-        End Get
-    End Property
 
     Public Shared ReadOnly Property Forms As New DefaultForms
 
