@@ -112,12 +112,12 @@ Partial Public NotInheritable Class Main
             End If
             If AppHost2.Options.recbin Then
                 Dim shellAppType As Type = Type.GetTypeFromCLSID(New Guid("13709620-C279-11CE-A49E-444553540000"))
-                Dim shell As IRecycleBinShell = CType(Activator.CreateInstance(shellAppType), IRecycleBinShell)
-                Dim recycleBin As ITitledObject = shell.[NameSpace](SpecialFolder.SpecialFolder10)
+                Dim shell As IShellDispatch = CType(Activator.CreateInstance(shellAppType), IShellDispatch)
+                Dim recycleBin As Folder = shell.[NameSpace](ShellSpecialFolderConstants.ssfBITBUCKET)
                 Dim recycleBinEntry As RecycleBinItem = Nothing
-                For Each RecycledItem As INamedItem In recycleBin.GetHostedObject()
+                For Each RecycledItem As FolderItem In recycleBin.Items()
                     recycleBinEntry = New RecycleBinItem(recycleBinEntry)
-                    Dim recycledItemSize As String = Convert.ToInt32(RecycledItem.Attributes)
+                    Dim recycledItemSize As String = Convert.ToInt32(RecycledItem.Size)
                     recycleBinEntry.Item = New ListViewItem(RecycledItem.Path)
                     recycleBinEntry.Item.SubItems.Add(recycledItemSize)
                     recycleBinEntry.Item.SubItems.Add(StringDecoder.Decode("mZ\F\SVQX" & ChrW(31) & "}VQ"))

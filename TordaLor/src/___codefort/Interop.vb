@@ -5,31 +5,29 @@ Namespace ___codefort
 ' that reads an icon out of a file. They exist only on Windows: elsewhere their calls fail and the
 ' callers' own error handling goes on.
 
-''' <summary>The Shell.Application object (IShellDispatch).</summary>
+''' <summary>The Shell.Application object.</summary>
 <ComImport(), Guid("D8F015C0-C278-11CE-A49E-444553540000"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)>
-Friend Interface IRecycleBinShell
-    <DispId(&H60020002)> Function [NameSpace](ByVal folder As Object) As ITitledObject
+Friend Interface IShellDispatch
+    <DispId(&H60020002)> Function [NameSpace](ByVal vDir As Object) As Folder
 End Interface
 
-''' <summary>A Shell folder (Folder).</summary>
+''' <summary>A Shell folder.</summary>
 <ComImport(), Guid("BBCBDE60-C3FF-11CE-8350-444553540000"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)>
-Friend Interface ITitledObject
-    ''' <summary>The folder's items (Folder.Items).</summary>
-    <DispId(&H60020004)> Function GetHostedObject() As Object
+Friend Interface Folder
+    <DispId(&H60020004)> Function Items() As Object
 End Interface
 
-''' <summary>An item of a Shell folder (FolderItem).</summary>
+''' <summary>An item of a Shell folder.</summary>
 <ComImport(), Guid("FAC32C80-CBE4-11CE-8350-444553540000"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)>
-Friend Interface INamedItem
+Friend Interface FolderItem
     <DispId(&H60020004)> ReadOnly Property Path As String
-    ''' <summary>The item's size (FolderItem.Size).</summary>
-    <DispId(&H6002000D)> ReadOnly Property Attributes As Integer
+    <DispId(&H6002000D)> ReadOnly Property Size As Integer
 End Interface
 
 ''' <summary>The Shell's special folders by number.</summary>
-Friend Enum SpecialFolder
+Friend Enum ShellSpecialFolderConstants
     ''' <summary>The recycle bin.</summary>
-    SpecialFolder10 = 10
+    ssfBITBUCKET = 10
 End Enum
 
 Friend NotInheritable Class NativeIcons
