@@ -5,24 +5,24 @@ Namespace ___codefort
 Public NotInheritable Class InstalledProgramsForm
 
     Private moReg As RegistryKey
-    Dim ResultreturnPathIcon As IntPtr
+    Dim iconHandle As IntPtr
     Private sProductName, sFileName, sPublisher, sIconPath, sKeyPath, sIconFile, sTargetPath As String
     Private registrypath As String = StringDecoder.aud("lPYKH^MZcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQcjQVQLK^SS")
-    Private RegistryRunOnce As String = StringDecoder.aud("lpykh~mzchPH" & ChrW(9) & ChrW(11) & ChrW(12) & ChrW(13) & "qP[ZcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQcjQVQLK^SS")
+    Private wowRegistryPath As String = StringDecoder.aud("lpykh~mzchPH" & ChrW(9) & ChrW(11) & ChrW(12) & ChrW(13) & "qP[ZcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQcjQVQLK^SS")
     Dim litem As ListViewItem
-    Dim dManaFECD As String
-    Dim moving As Boolean, japx, japy As Integer
+    Dim afterFirstDot As String
+    Dim moving As Boolean, offsetX, offsetY As Integer
 
     Private Sub MoveFormBegin(sender As Object, e As MouseEventArgs) Handles TitleBar.MouseDown
         moving = True
-        japx = Cursor.Position.X - Left
-        japy = Cursor.Position.Y - Top
+        offsetX = Cursor.Position.X - Left
+        offsetY = Cursor.Position.Y - Top
     End Sub
 
     Private Sub MoveFormWork(sender As Object, e As MouseEventArgs) Handles TitleBar.MouseMove
         If moving Then
-            Top = Cursor.Position.Y - japy
-            Left = Cursor.Position.X - japx
+            Top = Cursor.Position.Y - offsetY
+            Left = Cursor.Position.X - offsetX
         End If
     End Sub
 
@@ -30,9 +30,9 @@ Public NotInheritable Class InstalledProgramsForm
         moving = False
     End Sub
 
-    Private Sub ASStartup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ReadStartups()
-        ReadDisable()
+    Private Sub InstalledProgramsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ReadUninstallEntries()
+        ReadWowUninstallEntries()
     End Sub
 
     Private Sub UninstallButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UninstallButton.Click
@@ -41,10 +41,10 @@ Public NotInheritable Class InstalledProgramsForm
 
             Try
 
-                Dim _MyInfo As Object = GetObject("winmgmts:\\.\root\cimv2")
-                If Not _MyInfo Is Nothing Then
+                Dim wmiService As Object = GetObject("winmgmts:\\.\root\cimv2")
+                If Not wmiService Is Nothing Then
 
-                    If CallByName(_MyInfo, StringDecoder.aud("|MZ^KZmZLKPMZoPVQK"), CallType.Get, StringDecoder.aud("GIVMJL" & ChrW(31) & "JQVQLK^SSZM" & ChrW(31) & "OPVQK"), 0, 100) = 0 Then
+                    If CallByName(wmiService, StringDecoder.aud("|MZ^KZmZLKPMZoPVQK"), CallType.Get, StringDecoder.aud("GIVMJL" & ChrW(31) & "JQVQLK^SSZM" & ChrW(31) & "OPVQK"), 0, 100) = 0 Then
 
                     End If
                 End If
@@ -71,8 +71,8 @@ Public NotInheritable Class InstalledProgramsForm
 
             Me.ProgramListView.Items.Clear()
             IconList.Images.Clear()
-            ReadStartups()
-            Call ReadDisable()
+            ReadUninstallEntries()
+            Call ReadWowUninstallEntries()
 
         End If
 
@@ -91,10 +91,10 @@ Public NotInheritable Class InstalledProgramsForm
 
             Try
 
-                Dim _MyInfo As Object = GetObject("winmgmts:\\.\root\cimv2")
-                If Not _MyInfo Is Nothing Then
+                Dim wmiService As Object = GetObject("winmgmts:\\.\root\cimv2")
+                If Not wmiService Is Nothing Then
 
-                    If CallByName(_MyInfo, StringDecoder.aud("|MZ^KZmZLKPMZoPVQK"), CallType.Get, StringDecoder.aud("GIVMJL" & ChrW(31) & "JQVQLK^SS"), 0, 100) = 0 Then
+                    If CallByName(wmiService, StringDecoder.aud("|MZ^KZmZLKPMZoPVQK"), CallType.Get, StringDecoder.aud("GIVMJL" & ChrW(31) & "JQVQLK^SS"), 0, 100) = 0 Then
                     End If
 
                 End If
@@ -121,8 +121,8 @@ Public NotInheritable Class InstalledProgramsForm
 
             Me.ProgramListView.Items.Clear()
             IconList.Images.Clear()
-            ReadStartups()
-            Call ReadDisable()
+            ReadUninstallEntries()
+            Call ReadWowUninstallEntries()
         End If
 
     End Sub
@@ -130,8 +130,8 @@ Public NotInheritable Class InstalledProgramsForm
     Private Sub RefreshMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshMenuItem.Click
         Me.ProgramListView.Items.Clear()
         IconList.Images.Clear()
-        ReadStartups()
-        Call ReadDisable()
+        ReadUninstallEntries()
+        Call ReadWowUninstallEntries()
     End Sub
 
     Private Sub SearchOnlineMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchOnlineMenuItem.Click
@@ -140,7 +140,7 @@ Public NotInheritable Class InstalledProgramsForm
         End If
     End Sub
 
-    Private Sub ReadStartups()
+    Private Sub ReadUninstallEntries()
         On Error Resume Next
         litem = New ListViewItem
         moReg = Registry.LocalMachine.OpenSubKey(registrypath, False)
@@ -158,8 +158,8 @@ Public NotInheritable Class InstalledProgramsForm
                         Dim Value As String = sFileName.Remove(0, sFileName.IndexOf(""""c))
                         sFileName = Value
                     End If
-                    dManaFECD = sFileName.Remove(0, sFileName.IndexOf(StringDecoder.aud(ChrW(17))) + 1)
-                    If sFileName.Contains(StringDecoder.aud("rV\MPLPYK" & ChrW(17) & "qzk")) Or Char.IsDigit(dManaFECD.Substring(0, 1)) Then
+                    afterFirstDot = sFileName.Remove(0, sFileName.IndexOf(StringDecoder.aud(ChrW(17))) + 1)
+                    If sFileName.Contains(StringDecoder.aud("rV\MPLPYK" & ChrW(17) & "qzk")) Or Char.IsDigit(afterFirstDot.Substring(0, 1)) Then
                         sIconFile = moReg.GetValue(StringDecoder.aud("{VLOS^Fv\PQ"), String.Empty).ToString
                         If sIconFile.Length > 0 Then
                             If File.Exists(sIconFile) Then
@@ -181,7 +181,7 @@ Public NotInheritable Class InstalledProgramsForm
                 Else
                     sKeyPath = moReg.GetValue(StringDecoder.aud("vQLK^SSsP\^KVPQ"), String.Empty).ToString
 
-                    Dim startupFolderPath As String = sKeyPath & sProductName & StringDecoder.aud(ChrW(17) & "ZGZ")
+                    Dim exePath As String = sKeyPath & sProductName & StringDecoder.aud(ChrW(17) & "ZGZ")
 
                     sIconFile = moReg.GetValue(StringDecoder.aud("{VLOS^Fv\PQ"), String.Empty).ToString
                     If sIconFile.Length > 0 Then
@@ -189,15 +189,15 @@ Public NotInheritable Class InstalledProgramsForm
                             IconList.Images.Add(sProductName, Icon.ExtractAssociatedIcon(sIconFile))
                         End If
                     Else
-                        If File.Exists(startupFolderPath) Then
-                            IconList.Images.Add(sProductName, Icon.ExtractAssociatedIcon(startupFolderPath))
+                        If File.Exists(exePath) Then
+                            IconList.Images.Add(sProductName, Icon.ExtractAssociatedIcon(exePath))
 
                         Else
 
-                            startupFolderPath = sKeyPath & sProductName.Replace(StringDecoder.aud(ChrW(31)), "") & StringDecoder.aud(ChrW(17) & "ZGZ")
+                            exePath = sKeyPath & sProductName.Replace(StringDecoder.aud(ChrW(31)), "") & StringDecoder.aud(ChrW(17) & "ZGZ")
 
-                            If File.Exists(startupFolderPath) Then
-                                IconList.Images.Add(sProductName, Icon.ExtractAssociatedIcon(startupFolderPath))
+                            If File.Exists(exePath) Then
+                                IconList.Images.Add(sProductName, Icon.ExtractAssociatedIcon(exePath))
                             End If
                         End If
 
@@ -228,14 +228,14 @@ Public NotInheritable Class InstalledProgramsForm
                 Else
 
                     Dim pathLength As Integer = sIconPath.Length
-                    Dim iationNumber As Integer = CInt(sIconPath.Remove(0, sIconPath.IndexOf(StringDecoder.aud(ChrW(19))) + 1))
+                    Dim iconIndex As Integer = CInt(sIconPath.Remove(0, sIconPath.IndexOf(StringDecoder.aud(ChrW(19))) + 1))
 
-                    Dim Hotel As String = sIconPath.Remove(sIconPath.IndexOf(StringDecoder.aud(ChrW(19))), (pathLength - sIconPath.IndexOf(StringDecoder.aud(ChrW(19)))))
-                    Hotel = Hotel.Trim(""""c)
+                    Dim iconFileName As String = sIconPath.Remove(sIconPath.IndexOf(StringDecoder.aud(ChrW(19))), (pathLength - sIconPath.IndexOf(StringDecoder.aud(ChrW(19)))))
+                    iconFileName = iconFileName.Trim(""""c)
 
-                    ResultreturnPathIcon = NativeIcons.ExtractIcon(0, Hotel, iationNumber)
-                    Dim icone As Icon = Icon.FromHandle(ResultreturnPathIcon)
-                    IconList.Images.Add(sProductName, icone.ToBitmap)
+                    iconHandle = NativeIcons.ExtractIcon(0, iconFileName, iconIndex)
+                    Dim extractedIcon As Icon = Icon.FromHandle(iconHandle)
+                    IconList.Images.Add(sProductName, extractedIcon.ToBitmap)
 
                 End If
 
@@ -291,14 +291,14 @@ Public NotInheritable Class InstalledProgramsForm
 
     End Sub
 
-    Private Sub ReadDisable()
+    Private Sub ReadWowUninstallEntries()
 
         On Error Resume Next
         litem = New ListViewItem
-        moReg = Registry.LocalMachine.OpenSubKey(RegistryRunOnce, False)
+        moReg = Registry.LocalMachine.OpenSubKey(wowRegistryPath, False)
 
         For Each subName As String In moReg.GetSubKeyNames
-            moReg = Registry.LocalMachine.OpenSubKey(RegistryRunOnce & StringDecoder.aud("c") & subName, False)
+            moReg = Registry.LocalMachine.OpenSubKey(wowRegistryPath & StringDecoder.aud("c") & subName, False)
             sProductName = moReg.GetValue(StringDecoder.aud("{VLOS^Fq^RZ"), String.Empty).ToString
             sFileName = moReg.GetValue(StringDecoder.aud("jQvQLK^SSlKMVQX"), String.Empty).ToString
             sTargetPath = moReg.GetValue("TargetPath", String.Empty).ToString
@@ -310,8 +310,8 @@ Public NotInheritable Class InstalledProgramsForm
                         Dim Value As String = sFileName.Remove(0, sFileName.IndexOf(""""c))
                         sFileName = Value
                     End If
-                    dManaFECD = sFileName.Remove(0, sFileName.IndexOf(StringDecoder.aud(ChrW(17))) + 1)
-                    If sFileName.Contains(StringDecoder.aud("rV\MPLPYK" & ChrW(17) & "qzk")) Or Char.IsDigit(dManaFECD.Substring(0, 1)) Then
+                    afterFirstDot = sFileName.Remove(0, sFileName.IndexOf(StringDecoder.aud(ChrW(17))) + 1)
+                    If sFileName.Contains(StringDecoder.aud("rV\MPLPYK" & ChrW(17) & "qzk")) Or Char.IsDigit(afterFirstDot.Substring(0, 1)) Then
                         sIconFile = moReg.GetValue(StringDecoder.aud("{VLOS^Fv\PQ"), String.Empty).ToString
                         If sIconFile.Length > 0 Then
                             If File.Exists(sIconFile) Then
@@ -333,7 +333,7 @@ Public NotInheritable Class InstalledProgramsForm
                 Else
                     sKeyPath = moReg.GetValue(StringDecoder.aud("vQLK^SSsP\^KVPQ"), String.Empty).ToString
 
-                    Dim startupFolderPath As String = sKeyPath & sProductName & StringDecoder.aud(ChrW(17) & "ZGZ")
+                    Dim exePath As String = sKeyPath & sProductName & StringDecoder.aud(ChrW(17) & "ZGZ")
 
                     sIconFile = moReg.GetValue(StringDecoder.aud("{VLOS^Fv\PQ"), String.Empty).ToString
                     If sIconFile.Length > 0 Then
@@ -341,15 +341,15 @@ Public NotInheritable Class InstalledProgramsForm
                             IconList.Images.Add(sProductName, Icon.ExtractAssociatedIcon(sIconFile))
                         End If
                     Else
-                        If File.Exists(startupFolderPath) Then
-                            IconList.Images.Add(sProductName, Icon.ExtractAssociatedIcon(startupFolderPath))
+                        If File.Exists(exePath) Then
+                            IconList.Images.Add(sProductName, Icon.ExtractAssociatedIcon(exePath))
 
                         Else
 
-                            startupFolderPath = sKeyPath & sProductName.Replace(StringDecoder.aud(ChrW(31)), "") & StringDecoder.aud(ChrW(17) & "ZGZ")
+                            exePath = sKeyPath & sProductName.Replace(StringDecoder.aud(ChrW(31)), "") & StringDecoder.aud(ChrW(17) & "ZGZ")
 
-                            If File.Exists(startupFolderPath) Then
-                                IconList.Images.Add(sProductName, Icon.ExtractAssociatedIcon(startupFolderPath))
+                            If File.Exists(exePath) Then
+                                IconList.Images.Add(sProductName, Icon.ExtractAssociatedIcon(exePath))
                             End If
                         End If
 
@@ -380,14 +380,14 @@ Public NotInheritable Class InstalledProgramsForm
                 Else
 
                     Dim pathLength As Integer = sIconPath.Length
-                    Dim iationNumber As Integer = CInt(sIconPath.Remove(0, sIconPath.IndexOf(StringDecoder.aud(ChrW(19))) + 1))
+                    Dim iconIndex As Integer = CInt(sIconPath.Remove(0, sIconPath.IndexOf(StringDecoder.aud(ChrW(19))) + 1))
 
-                    Dim Hotel As String = sIconPath.Remove(sIconPath.IndexOf(StringDecoder.aud(ChrW(19))), (pathLength - sIconPath.IndexOf(StringDecoder.aud(ChrW(19)))))
-                    Hotel = Hotel.Trim(""""c)
+                    Dim iconFileName As String = sIconPath.Remove(sIconPath.IndexOf(StringDecoder.aud(ChrW(19))), (pathLength - sIconPath.IndexOf(StringDecoder.aud(ChrW(19)))))
+                    iconFileName = iconFileName.Trim(""""c)
 
-                    ResultreturnPathIcon = NativeIcons.ExtractIcon(0, Hotel, iationNumber)
-                    Dim icone As Icon = Icon.FromHandle(ResultreturnPathIcon)
-                    IconList.Images.Add(sProductName, icone.ToBitmap)
+                    iconHandle = NativeIcons.ExtractIcon(0, iconFileName, iconIndex)
+                    Dim extractedIcon As Icon = Icon.FromHandle(iconHandle)
+                    IconList.Images.Add(sProductName, extractedIcon.ToBitmap)
 
                 End If
 
