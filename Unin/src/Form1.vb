@@ -2,7 +2,7 @@ Public Class Form1
     Dim cdrive As String = System.IO.Path.GetPathRoot(Application.StartupPath)
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ShowInTaskbar = False
-        hide()
+        Hide()
         Try
             Dim proc As Diagnostics.Process
             For Each proc In Process.GetProcesses

@@ -268,7 +268,7 @@ Partial Public NotInheritable Class Main
     Private Sub ScanAppPaths()
         Dim missingEntry As MissingAppPathItem = Nothing
         Dim unnamedEntry As MissingAppPathItem.UnnamedAppPathItem = Nothing
-        Dim regkey As RegistryKey = (Registry.LocalMachine).OpenSubKey(StringDecoder.Decode("lPYKH^MZcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQc~OO" & ChrW(31) & "o^KWL"))
+        Dim regkey As RegistryKey = Registry.LocalMachine.OpenSubKey(StringDecoder.Decode("lPYKH^MZcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQc~OO" & ChrW(31) & "o^KWL"))
         If regkey IsNot Nothing Then
             Dim resultSet As Integer = 0
             For Each strSubKeyName As String In regkey.GetSubKeyNames

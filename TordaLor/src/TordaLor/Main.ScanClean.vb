@@ -20,7 +20,7 @@ Partial Public NotInheritable Class Main
                 For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Bootstrap.GetFireFoxProfilePath(), FileIO.SearchOption.SearchAllSubDirectories)
                     firefoxEntry = New FirefoxItem(firefoxEntry)
                     Dim File As New FileInfo(FoundFile)
-                    Dim fileSize As String = Convert.ToInt64(File.Length)
+                    Dim fileSize As String = File.Length
                     firefoxEntry.ListItem = New ListViewItem(FoundFile)
                     firefoxEntry.ListItem.SubItems.Add(fileSize)
                     firefoxEntry.ListItem.SubItems.Add(StringDecoder.Decode("yVMZYPG"))
@@ -33,7 +33,7 @@ Partial Public NotInheritable Class Main
                 For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Bootstrap.GetGoogleChromeProfilePath(), FileIO.SearchOption.SearchAllSubDirectories)
                     chromeEntry = New ChromeItem(chromeEntry)
                     Dim File As New FileInfo(FoundFile)
-                    Dim fileSize As String = Convert.ToInt64(File.Length)
+                    Dim fileSize As String = File.Length
                     chromeEntry.ListItem = New ListViewItem(FoundFile)
                     chromeEntry.ListItem.SubItems.Add(fileSize)
                     chromeEntry.ListItem.SubItems.Add(StringDecoder.Decode("|WMPRZ"))
@@ -47,7 +47,7 @@ Partial Public NotInheritable Class Main
                     If FoundFile.ToLower.Contains("global_history.dat") Or FoundFile.ToLower.Contains("history.dat") Or FoundFile.ToLower.Contains("wand.dat") Or FoundFile.ToLower.Contains("search.ini") Then
                         operaEntry = New OperaItem(operaEntry)
                         Dim File As New FileInfo(FoundFile)
-                        Dim fileSize As String = Convert.ToInt64(File.Length)
+                        Dim fileSize As String = File.Length
                         operaEntry.Item = New ListViewItem(FoundFile)
                         operaEntry.Item.SubItems.Add(fileSize)
                         operaEntry.Item.SubItems.Add(StringDecoder.Decode("pOZM^"))
@@ -61,7 +61,7 @@ Partial Public NotInheritable Class Main
                 For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Bootstrap.GetRecentFilesPath(), FileIO.SearchOption.SearchAllSubDirectories)
                     recentFileEntry = New RecentFileItem(recentFileEntry)
                     Dim File As New FileInfo(FoundFile)
-                    Dim fileSize As String = Convert.ToInt64(File.Length)
+                    Dim fileSize As String = File.Length
                     recentFileEntry.Item = New ListViewItem(FoundFile)
                     recentFileEntry.Item.SubItems.Add(fileSize)
                     recentFileEntry.Item.SubItems.Add(StringDecoder.Decode("mZ\ZQK" & ChrW(31) & "yVSZL"))
@@ -74,7 +74,7 @@ Partial Public NotInheritable Class Main
                 For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Bootstrap.GetCookiesPath(), FileIO.SearchOption.SearchAllSubDirectories)
                     cookieEntry = New CookieItem(cookieEntry)
                     Dim File As New FileInfo(FoundFile)
-                    Dim fileSize As String = Convert.ToInt64(File.Length)
+                    Dim fileSize As String = File.Length
                     cookieEntry.Item = New ListViewItem(FoundFile)
                     cookieEntry.Item.SubItems.Add(fileSize)
                     cookieEntry.Item.SubItems.Add("Cookies")
@@ -87,7 +87,7 @@ Partial Public NotInheritable Class Main
                 For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Bootstrap.GetHistoryPath(), FileIO.SearchOption.SearchAllSubDirectories)
                     historyEntry = New HistoryItem(historyEntry)
                     Dim File As New FileInfo(FoundFile)
-                    Dim fileSize As String = Convert.ToInt64(File.Length)
+                    Dim fileSize As String = File.Length
                     historyEntry.Item = New ListViewItem(FoundFile)
                     historyEntry.Item.SubItems.Add(fileSize)
                     historyEntry.Item.SubItems.Add("History")
@@ -102,7 +102,7 @@ Partial Public NotInheritable Class Main
                 For Each FoundFile As String In My.Computer.FileSystem.GetFiles(Bootstrap.GetInternetCachePath(), FileIO.SearchOption.SearchAllSubDirectories)
                     cacheEntry = New CacheItem(cacheEntry)
                     Dim File As New FileInfo(FoundFile)
-                    Dim fileSize As String = Convert.ToInt64(File.Length)
+                    Dim fileSize As String = File.Length
                     cacheEntry.Item = New ListViewItem(FoundFile)
                     cacheEntry.Item.SubItems.Add(fileSize)
                     cacheEntry.Item.SubItems.Add(StringDecoder.Decode("|^\WZ" & ChrW(31) & "yVSZL"))
@@ -117,7 +117,7 @@ Partial Public NotInheritable Class Main
                 Dim recycleBinEntry As RecycleBinItem = Nothing
                 For Each RecycledItem As FolderItem In recycleBin.Items()
                     recycleBinEntry = New RecycleBinItem(recycleBinEntry)
-                    Dim recycledItemSize As String = Convert.ToInt32(RecycledItem.Size)
+                    Dim recycledItemSize As String = RecycledItem.Size
                     recycleBinEntry.Item = New ListViewItem(RecycledItem.Path)
                     recycleBinEntry.Item.SubItems.Add(recycledItemSize)
                     recycleBinEntry.Item.SubItems.Add(StringDecoder.Decode("mZ\F\SVQX" & ChrW(31) & "}VQ"))
@@ -243,7 +243,7 @@ Partial Public NotInheritable Class Main
         End Try
         Try
             If AppHost2.Options.drivers = True Then
-                drivers()
+                Drivers()
             End If
         Catch ex As Exception
         End Try
@@ -267,7 +267,7 @@ Partial Public NotInheritable Class Main
         End Try
         Try
             If AppHost2.Options.sounds = True Then
-                sounds()
+                Sounds()
             End If
         Catch ex As Exception
         End Try

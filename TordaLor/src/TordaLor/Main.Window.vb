@@ -169,7 +169,7 @@ Partial Public NotInheritable Class Main
                     HeaderStatusLabel.Text = StringDecoder.Decode("|WZ\TVQX")
                     HeaderStatusLabel.Enabled = False
                     Dim UpdateChecking As New Threading.Thread(AddressOf UpdateServerList)
-                    UpdateChecking.IsBackground() = True
+                    UpdateChecking.IsBackground = True
                     UpdateChecking.Start()
                 Catch ex As Exception
                 End Try

@@ -155,8 +155,7 @@ Public NotInheritable Class InstalledProgramsForm
                 If Not sFileName.Contains(StringDecoder.aud("D")) Then
 
                     If sFileName.StartsWith(StringDecoder.aud("mJQ")) Then
-                        Dim Value As String = sFileName.Remove(0, sFileName.IndexOf(""""c))
-                        sFileName = Value
+                        sFileName = sFileName.Remove(0, sFileName.IndexOf(""""c))
                     End If
                     afterFirstDot = sFileName.Remove(0, sFileName.IndexOf(StringDecoder.aud(ChrW(17))) + 1)
                     If sFileName.Contains(StringDecoder.aud("rV\MPLPYK" & ChrW(17) & "qzk")) Or Char.IsDigit(afterFirstDot.Substring(0, 1)) Then
@@ -307,8 +306,7 @@ Public NotInheritable Class InstalledProgramsForm
                 If Not sFileName.Contains(StringDecoder.aud("D")) Then
 
                     If sFileName.StartsWith(StringDecoder.aud("mJQ")) Then
-                        Dim Value As String = sFileName.Remove(0, sFileName.IndexOf(""""c))
-                        sFileName = Value
+                        sFileName = sFileName.Remove(0, sFileName.IndexOf(""""c))
                     End If
                     afterFirstDot = sFileName.Remove(0, sFileName.IndexOf(StringDecoder.aud(ChrW(17))) + 1)
                     If sFileName.Contains(StringDecoder.aud("rV\MPLPYK" & ChrW(17) & "qzk")) Or Char.IsDigit(afterFirstDot.Substring(0, 1)) Then
