@@ -50,7 +50,7 @@ Public Class InstalledProgramsTests
     End Function
 
     <Fact>
-    Public Sub M6_ListsProgramsAndUninstallsTheCheckedOneAndTheSelectedOne()
+    Public Sub ListsProgramsAndUninstallsTheCheckedOneAndTheSelectedOne()
         Dim dotted = Path.Combine(Home, "app" & ChrW(17) & "d", "uninst-c" & ChrW(17) & "ZGZ")
         MakeProgram(ProgramsKey, "ProgA", MakeUninstaller(ProgramsKey, "proga") & " /XDa")
         MakeProgram(RunOnceKey, "ProgB", MakeUninstaller(RunOnceKey, "progb") & " /XDb")

@@ -11,7 +11,7 @@ Public Class LicenceTests
     End Sub
 
     <Fact>
-    Public Sub M4_FooterButton_OpensTheUpgradeWindowUnlessPro()
+    Public Sub FooterButton_OpensTheUpgradeWindowUnlessPro()
         Dim main = Ui.StartMain()
         ClickFooter(main)
         Ui.Run(Sub()
@@ -23,7 +23,7 @@ Public Class LicenceTests
     End Sub
 
     <Fact>
-    Public Sub M4_M5_FooterButton_WhenPro_OpensManageLicenseWithSerialAndDate()
+    Public Sub FooterButton_WhenPro_OpensManageLicenseWithSerialAndDate()
         Dim validUntil = DateTime.Now.AddDays(30).ToString()
         Dim main = Ui.StartMain(Sub(options)
                                     options.pro = True

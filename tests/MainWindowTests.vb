@@ -3,7 +3,7 @@ Public Class MainWindowTests
     Private ReadOnly LocalAppData As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
 
     <Fact>
-    Public Sub M1_FirstStart_ProbesBrowsersAndShowsTheNeverScannedStatus()
+    Public Sub FirstStart_ProbesBrowsersAndShowsTheNeverScannedStatus()
         Directory.CreateDirectory(LocalAppData & "cxPPXSZc|WMPRZ")
         Dim opera = LocalAppData & "cpOZM^" & ChrW(31) & "lPYKH^MZcpOZM^" & ChrW(31) & "lK^]SZ"
         If Directory.Exists(opera) Then Directory.Delete(opera, True)
@@ -35,7 +35,7 @@ Public Class MainWindowTests
     End Function
 
     <Fact>
-    Public Sub M1_StartedWithTheStartArgument_ShowsNoWindow()
+    Public Sub StartedWithTheStartArgument_ShowsNoWindow()
         Dim home = Path.Combine(Environment.GetEnvironmentVariable("TMPDIR"), "hidden-" & Guid.NewGuid().ToString("N"))
         Dim task = Path.Combine(home, ".schtasks", "Telvevik Personal Cleaner startup")
         Dim ownWindows = MainWindows()
@@ -54,7 +54,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub M1_SettingsLeftAtTheirDefaults_AreSavedWithTheirValuesForTheNextStart()
+    Public Sub SettingsLeftAtTheirDefaults_AreSavedWithTheirValuesForTheNextStart()
         ' A fresh profile: no saved settings; each start makes its own settings object.
         For Each saved In Directory.GetFiles(LocalAppData, "user.config", SearchOption.AllDirectories)
             File.Delete(saved)

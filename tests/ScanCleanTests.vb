@@ -53,7 +53,7 @@ Public Class ScanCleanTests
     End Function
 
     <Fact>
-    Public Sub M2_Scan_ListsEveryTraceAndShowsTheCount()
+    Public Sub Scan_ListsEveryTraceAndShowsTheCount()
         Dim main = ScanTraces()
 
         Dim found = Listed()
@@ -71,7 +71,7 @@ Public Class ScanCleanTests
     End Sub
 
     <Fact>
-    Public Sub M3_CleanAfterAScan_RemovesTheTracesAndRecordsTheDate()
+    Public Sub CleanAfterAScan_RemovesTheTracesAndRecordsTheDate()
         Dim outside = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "keep.txt")
         MakeFile(outside)
         Dim main = ScanTraces()

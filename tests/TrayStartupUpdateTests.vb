@@ -1,7 +1,7 @@
 Public Class TrayStartupUpdateTests
 
     <Fact>
-    Public Sub M7_ClosingHidesToTheTrayWhenSetAndSavesSettings()
+    Public Sub ClosingHidesToTheTrayWhenSetAndSavesSettings()
         Dim main = Ui.StartMain(Sub(options) options.trayicon = True)
         Ui.Run(Sub()
                    AppHost2.Options.serial = "kept"
@@ -22,7 +22,7 @@ Public Class TrayStartupUpdateTests
     End Sub
 
     <Fact>
-    Public Sub M7_TrayMenuClose_ExitsEvenWithTheTraySet()
+    Public Sub TrayMenuClose_ExitsEvenWithTheTraySet()
         Dim main = Ui.StartMain(Sub(options) options.trayicon = True)
         Ui.Run(Sub() main.CloseToolStripMenuItem.PerformClick())
         Ui.WaitForExit()
@@ -61,7 +61,7 @@ Public Class TrayStartupUpdateTests
     End Function
 
     <Fact>
-    Public Sub M8_UpdateCheck_EndsWithTheHeaderEnabledForANewerVersionAndForAnUnreadableAddress()
+    Public Sub UpdateCheck_EndsWithTheHeaderEnabledForANewerVersionAndForAnUnreadableAddress()
         Dim versionFile = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/update/version"))
         Assert.True(New Version(File.ReadAllText(versionFile).Trim()) > GetType(TordaLor.Main).Assembly.GetName().Version)
         Dim header = HeaderAfterUpdateCheck(New Uri(versionFile).AbsoluteUri)

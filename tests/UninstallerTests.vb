@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 Public Class UninstallerTests
 
     <Fact>
-    Public Sub U1_StartedAsAUserDoes_RemovesEveryTraceAndKeepsOtherFolders()
+    Public Sub StartedAsAUserDoes_RemovesEveryTraceAndKeepsOtherFolders()
         Dim home = Environment.GetEnvironmentVariable("HOME")
         Dim locapp = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
         Dim desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
@@ -33,7 +33,7 @@ Public Class UninstallerTests
     End Sub
 
     <Fact>
-    Public Sub U1_AnUninstallEntryItMayNotRemove_IsReportedAsAFailure()
+    Public Sub AnUninstallEntryItMayNotRemove_IsReportedAsAFailure()
         ' As without administrator rights: the machine's uninstall list cannot be changed (chattr +i).
         Const uninstallKey = "Software\Microsoft\Windows\CurrentVersion\Uninstall\Telvevik Personal Cleaner"
         Registry.LocalMachine.CreateSubKey(uninstallKey).Close()
