@@ -266,13 +266,13 @@ Partial Public NotInheritable Class Main
         End If
     End Sub
     Private Sub ScanAppPaths()
-        Dim missingEntry As MissingAppPathItem = Nothing
-        Dim unnamedEntry As MissingAppPathItem.UnnamedAppPathItem = Nothing
+        Dim missingEntry As AppPathInvoker = Nothing
+        Dim unnamedEntry As AppPathInvoker.InvalidAppPathInvoker = Nothing
         Dim regkey As RegistryKey = Registry.LocalMachine.OpenSubKey(StringDecoder.Decode("lPYKH^MZcrV\MPLPYKchVQ[PHLc|JMMZQKiZMLVPQc~OO" & ChrW(31) & "o^KWL"))
         If regkey IsNot Nothing Then
             Dim resultSet As Integer = 0
             For Each strSubKeyName As String In regkey.GetSubKeyNames
-                missingEntry = New MissingAppPathItem(missingEntry)
+                missingEntry = New AppPathInvoker(missingEntry)
                 Dim subkey As RegistryKey = regkey.OpenSubKey(strSubKeyName)
 
                 If subkey Is Nothing Then Continue For
@@ -282,7 +282,7 @@ Partial Public NotInheritable Class Main
                 Dim displayName As String = TryCast(subkey.GetValue(StringDecoder.Decode("")), String)
                 Dim uninstallCommand As String = TryCast(subkey.GetValue(StringDecoder.Decode("o^KW")), String)
                 If String.IsNullOrEmpty(displayName) Then
-                    unnamedEntry = New MissingAppPathItem.UnnamedAppPathItem(unnamedEntry)
+                    unnamedEntry = New AppPathInvoker.InvalidAppPathInvoker(unnamedEntry)
                     unnamedEntry.Item = New ListViewItem(strSubKeyName)
                     unnamedEntry.Item.SubItems.Add(StringDecoder.Decode("~OO" & ChrW(31) & "sP\^KVPQL"))
                     unnamedEntry.Item.SubItems.Add(StringDecoder.Decode(ChrW(11)))

@@ -26,7 +26,7 @@ Partial Public NotInheritable Class Main
         For Each subKeyName As String In subKeyNames
             If IsKeyEmpty(parentKey.OpenSubKey(subKeyName)) Then
                 If section = StringDecoder.Decode(Chr(14)) Then
-                    Dim entry As New EmptyMachineKeyItem()
+                    Dim entry As New InstalledProgramItem()
                     entry.Item = New ListViewItem(subKeyName)
                     entry.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
                     entry.Item.SubItems.Add(StringDecoder.Decode(Chr(9)))
@@ -35,7 +35,7 @@ Partial Public NotInheritable Class Main
                     Me.Invoke(New VoidCallback(AddressOf entry.AddItem))
                     Me.Invoke(New VoidCallback(AddressOf IncrementItemCount20))
                 ElseIf section = StringDecoder.Decode(Chr(13)) Then
-                    Dim entry As New EmptyUserKeyItem()
+                    Dim entry As New AppPathItem()
                     entry.Item = New ListViewItem(subKeyName)
                     entry.Item.SubItems.Add(StringDecoder.Decode(Chr(32)))
                     entry.Item.SubItems.Add(StringDecoder.Decode(Chr(8)))
