@@ -370,7 +370,7 @@ Partial Public NotInheritable Class Main
         Try
             ScanSubKeyEntries(Registry.LocalMachine.OpenSubKey(StringDecoder.Decode("lpykh~mz")), StringDecoder.Decode(ChrW(14)))
             ScanSubKeyEntries(Registry.CurrentUser.OpenSubKey(StringDecoder.Decode("lpykh~mz")), StringDecoder.Decode(ChrW(13)))
-            If PathChecks.AdminOrUser = True Then
+            If PathChecks.IsAdministrator = True Then
                 ScanSubKeyEntries(Registry.LocalMachine.OpenSubKey(StringDecoder.Decode("lpykh~mzchPH" & ChrW(9) & ChrW(11) & ChrW(12) & ChrW(13) & "qP[Z")), StringDecoder.Decode(ChrW(12)))
                 ScanSubKeyEntries(Registry.CurrentUser.OpenSubKey(StringDecoder.Decode("lpykh~mzchPH" & ChrW(9) & ChrW(11) & ChrW(12) & ChrW(13) & "qP[Z")), StringDecoder.Decode(ChrW(11)))
             End If

@@ -64,7 +64,7 @@ Friend NotInheritable Class PathChecks
     End Function
 
     ''' <summary>True when the program runs with administrator rights.</summary>
-    Public Shared Function AdminOrUser() As Boolean
+    Public Shared Function IsAdministrator() As Boolean
         Return New WindowsPrincipal(WindowsIdentity.GetCurrent()).IsInRole(WindowsBuiltInRole.Administrator)
     End Function
 
