@@ -51,11 +51,14 @@ Public Class InstalledProgramsTests
 
     <Fact>
     Public Sub ListsProgramsAndUninstallsTheCheckedOneAndTheSelectedOne()
-        Dim dotted = Path.Combine(Home, "app" & ChrW(17) & "d", "uninst-c" & ChrW(17) & "ZGZ")
+        ' Outside the scratch folder, whose name may hold the hidden "{" ("D") that sends a command
+        ' down the installer-package branch, which does not cut the program part.
+        Dim dotted = "/nonexistent/app" & ChrW(17) & "d/uninst-c" & ChrW(17) & "ZGZ"
+        Dim gone = "/nonexistent/uninst-d"
         MakeProgram(ProgramsKey, "ProgA", MakeUninstaller(ProgramsKey, "proga") & " /XDa")
         MakeProgram(RunOnceKey, "ProgB", MakeUninstaller(RunOnceKey, "progb") & " /XDb")
         MakeProgram(ProgramsKey, "ProgC", """" & dotted & """ /S")
-        MakeProgram(RunOnceKey, "ProgD", Path.Combine(Home, "uninst-d") & " /S")
+        MakeProgram(RunOnceKey, "ProgD", gone & " /S")
         Dim bare = {StripLastRead(ProgramsKey), StripLastRead(RunOnceKey)}
         Dim main = Ui.StartMain()
 
@@ -69,7 +72,7 @@ Public Class InstalledProgramsTests
                        Dim expected = If(bare.Contains(list.Items(i).Text), {"", ""}, {"2.1", "15" & ChrW(18) & "01" & ChrW(18) & "2024"})
                        Assert.Equal({list.Items(i).Text & " Ltd", "1234" & ChrW(31) & "t]"}.Concat(expected), row(i).Skip(1).Take(4))
                    Next
-                   Assert.Equal({dotted, Path.Combine(Home, "uninst-d")}, {row(2)(5), row(3)(5)})
+                   Assert.Equal({dotted, gone}, {row(2)(5), row(3)(5)})
 
                    list.Items(0).Checked = True
                    window.UninstallButton.PerformClick()
